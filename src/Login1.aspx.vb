@@ -1,0 +1,49 @@
+Imports System.Data.SqlClient
+Imports System.Web.UI.WebControls
+
+Public Class login1
+    Inherits System.Web.UI.Page
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    End Sub
+
+    Private Sub btn_loginID_ServerClick(sender As Object, e As EventArgs) Handles btn_loginID.ServerClick
+        If txt_cedulaID.Value = Nothing Or txt_cedulaID.Value = "" Then Exit Sub
+        If txt_claveID.Value = Nothing Or txt_claveID.Value = "" Then Exit Sub
+
+        '++ Se prepara la acción a ejecitar
+        Dim strQuery As String = Nothing
+        Dim intResultado_id As Integer = 0 '++ Resultado que nos devuelve el query
+        '++ Se prepara la sección de acceso a la BD y configuración de las tablas a llenar.
+        '++ Se realiza la consulta en la BD
+        strQuery = "SELECT * FROM Maestro_Seguridad.dbo.Maestro_Usuarios WHERE int_cedula = @cedula AND str_clave = @clave AND bit_status = 1"
+        Dim dataAdapter As New SqlDataAdapter(strQuery, "Data Source=db-server.example;Initial Catalog=TurboSabre;User ID=<USUARIO_BD>;Password=<CLAVE_BD>")
+        dataAdapter.SelectCommand.Parameters.AddWithValue("@cedula", txt_cedulaID.Value)
+        dataAdapter.SelectCommand.Parameters.AddWithValue("@clave", txt_claveID.Value)
+        Dim ds As DataTable = New DataTable
+        Try
+            dataAdapter.Fill(ds)
+            'Se verifica si el usuario existe
+            If ds.Rows.Count > 0 Then
+                Session.Add("Login", True)
+                Session.Add("User_CI", txt_cedulaID.Value.ToString)
+                Response.Redirect("Solicitud.aspx")
+            Else
+                ctrNotificacionID.Notificaciones(3, "El usuario no está registrado.")
+            End If
+
+        Catch ex As Exception
+            ctrNotificacionID.Notificaciones(3, "Excepción en el sistema. Contacte al departamento de sistemas/Desarrollos.")
+            Exit Sub
+        End Try
+
+    End Sub
+
+    Private Sub txt_rpt_nvaClaveID_TextChanged(sender As Object, e As EventArgs) Handles txt_rpt_nvaClaveID.TextChanged
+        If txt_nvaClaveID.Text = txt_rpt_nvaClaveID.Text Then
+            pnl_claveRptID.Visible = False
+        Else
+            pnl_claveRptID.Visible = True
+        End If
+    End Sub
+End Class

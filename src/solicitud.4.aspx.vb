@@ -1,0 +1,683 @@
+Imports System.Data.SqlClient
+Imports System.Data
+
+Partial Public Class solicitud
+    Inherits System.Web.UI.Page
+
+#Region "Validar fechas de entrada y salida"
+    ''' <summary>
+    ''' Checks the check-in and check-out boxes of one guest row, numbered 1 to 10. Any other
+    ''' HuespedId matches no Case and does nothing.
+    ''' </summary>
+    Public Sub ValidarFechas(ByVal HuespedId As Integer)
+
+        ' Assigning Nothing to a DateTime gives DateTime.MinValue, so both dates start at that
+        ' value until the parsed text replaces them.
+        Dim Fecin As New DateTime
+        Fecin = Nothing
+
+        Dim Fecout As New DateTime
+        Fecout = Nothing
+
+        Dim flag As Boolean
+
+        Select Case HuespedId
+            Case 1
+                ' In VB, comparing a String with = treats Nothing and "" as equal, so either test
+                ' covers both cases. Or evaluates all four comparisons every time.
+                If (txtFecindtsPxID_01.Text = Nothing) Or (txtFecindtsPxID_01.Text = "") Or (txtFecoutdtsPxID_01.Text = Nothing) Or (txtFecoutdtsPxID_01.Text = "") Then
+                    ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
+                Else
+                    ' The text is converted to DateTime with the current culture's date format.
+                    ' Text that cannot be parsed throws InvalidCastException, and nothing in this
+                    ' method catches it.
+                    Fecin = txtFecindtsPxID_01.Text
+                    Fecout = txtFecoutdtsPxID_01.Text
+
+                    ' Equal dates pass, because only a check-in strictly later than check-out is
+                    ' rejected. For example, 10/05 in and 10/05 out is accepted, while 11/05 in
+                    ' and 10/05 out is rejected.
+                    flag = Fecin > Fecout
+                    If flag = True Then
+                        ' Only the check-out box is cleared, so the check-in date stays and the
+                        ' user re-enters just the exit date.
+                        txtFecoutdtsPxID_01.Text = Nothing
+                        ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
+                        ' Only the out-of-order branch sets the modal Visible here. The
+                        ' empty-field branch above only loads the text.
+                        ctrModalInfoID.Visible = True
+                    End If
+                End If
+            Case 2
+                If (txtFecindtsPxID_02.Text = Nothing) Or (txtFecindtsPxID_02.Text = "") Or (txtFecoutdtsPxID_02.Text = Nothing) Or (txtFecoutdtsPxID_02.Text = "") Then
+                    ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
+                Else
+                    Fecin = txtFecindtsPxID_02.Text
+                    Fecout = txtFecoutdtsPxID_02.Text
+
+                    flag = Fecin > Fecout
+
+                    If flag = True Then
+                        txtFecoutdtsPxID_02.Text = Nothing
+                        ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
+                        ctrModalInfoID.Visible = True
+                    End If
+                End If
+            Case 3
+                If (txtFecindtsPxID_03.Text = Nothing) Or (txtFecindtsPxID_03.Text = "") Or (txtFecoutdtsPxID_03.Text = Nothing) Or (txtFecoutdtsPxID_03.Text = "") Then
+                    ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
+                Else
+                    Fecin = txtFecindtsPxID_03.Text
+                    Fecout = txtFecoutdtsPxID_03.Text
+
+                    flag = Fecin > Fecout
+
+                    If flag = True Then
+                        txtFecoutdtsPxID_03.Text = Nothing
+                        ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
+                        ctrModalInfoID.Visible = True
+                    End If
+                End If
+            Case 4
+                If (txtFecindtsPxID_04.Text = Nothing) Or (txtFecindtsPxID_04.Text = "") Or (txtFecoutdtsPxID_04.Text = Nothing) Or (txtFecoutdtsPxID_04.Text = "") Then
+                    ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
+                Else
+                    Fecin = txtFecindtsPxID_04.Text
+                    Fecout = txtFecoutdtsPxID_04.Text
+
+                    flag = Fecin > Fecout
+
+                    If flag = True Then
+                        txtFecoutdtsPxID_04.Text = Nothing
+                        ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
+                        ctrModalInfoID.Visible = True
+                    End If
+                End If
+            Case 5
+                If (txtFecindtsPxID_05.Text = Nothing) Or (txtFecindtsPxID_05.Text = "") Or (txtFecoutdtsPxID_05.Text = Nothing) Or (txtFecoutdtsPxID_05.Text = "") Then
+                    ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
+                Else
+                    Fecin = txtFecindtsPxID_05.Text
+                    Fecout = txtFecoutdtsPxID_05.Text
+
+                    flag = Fecin > Fecout
+
+                    If flag = True Then
+                        txtFecoutdtsPxID_05.Text = Nothing
+                        ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
+                        ctrModalInfoID.Visible = True
+                    End If
+                End If
+            Case 6
+                If (txtFecindtsPxID_06.Text = Nothing) Or (txtFecindtsPxID_06.Text = "") Or (txtFecoutdtsPxID_06.Text = Nothing) Or (txtFecoutdtsPxID_06.Text = "") Then
+                    ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
+                Else
+                    Fecin = txtFecindtsPxID_06.Text
+                    Fecout = txtFecoutdtsPxID_06.Text
+
+                    flag = Fecin > Fecout
+
+                    If flag = True Then
+                        txtFecoutdtsPxID_06.Text = Nothing
+                        ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
+                        ctrModalInfoID.Visible = True
+                    End If
+                End If
+            Case 7
+                If (txtFecindtsPxID_07.Text = Nothing) Or (txtFecindtsPxID_07.Text = "") Or (txtFecoutdtsPxID_07.Text = Nothing) Or (txtFecoutdtsPxID_07.Text = "") Then
+                    ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
+                Else
+                    Fecin = txtFecindtsPxID_07.Text
+                    Fecout = txtFecoutdtsPxID_07.Text
+
+                    flag = Fecin > Fecout
+
+                    If flag = True Then
+                        txtFecoutdtsPxID_07.Text = Nothing
+                        ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
+                        ctrModalInfoID.Visible = True
+                    End If
+                End If
+            Case 8
+                If (txtFecindtsPxID_08.Text = Nothing) Or (txtFecindtsPxID_08.Text = "") Or (txtFecoutdtsPxID_08.Text = Nothing) Or (txtFecoutdtsPxID_08.Text = "") Then
+                    ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
+                Else
+                    Fecin = txtFecindtsPxID_08.Text
+                    Fecout = txtFecoutdtsPxID_08.Text
+
+                    flag = Fecin > Fecout
+
+                    If flag = True Then
+                        txtFecoutdtsPxID_08.Text = Nothing
+                        ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
+                        ctrModalInfoID.Visible = True
+                    End If
+                End If
+            Case 9
+                If (txtFecindtsPxID_09.Text = Nothing) Or (txtFecindtsPxID_09.Text = "") Or (txtFecoutdtsPxID_09.Text = Nothing) Or (txtFecoutdtsPxID_09.Text = "") Then
+                    ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
+                Else
+                    Fecin = txtFecindtsPxID_09.Text
+                    Fecout = txtFecoutdtsPxID_09.Text
+
+                    flag = Fecin > Fecout
+
+                    If flag = True Then
+                        txtFecoutdtsPxID_09.Text = Nothing
+                        ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
+                        ctrModalInfoID.Visible = True
+                    End If
+                End If
+            Case 10
+                If (txtFecindtsPxID_10.Text = Nothing) Or (txtFecindtsPxID_10.Text = "") Or (txtFecoutdtsPxID_10.Text = Nothing) Or (txtFecoutdtsPxID_10.Text = "") Then
+                    ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
+                Else
+                    Fecin = txtFecindtsPxID_10.Text
+                    Fecout = txtFecoutdtsPxID_10.Text
+
+                    flag = Fecin > Fecout
+
+                    If flag = True Then
+                        txtFecoutdtsPxID_10.Text = Nothing
+                        ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
+                        ctrModalInfoID.Visible = True
+                    End If
+                End If
+        End Select
+
+    End Sub
+
+#End Region
+
+#Region "--> Validar acceso a la solicitud"
+
+    ''' <summary>
+    ''' Shows the request form only to users with at least one row in Control_Ficha_Hoteles for
+    ''' their session Cedula. Everyone else sees the access-information panel instead.
+    ''' </summary>
+    Public Sub ValidarAccesoSolicitud()
+
+        Dim dataAdapterHot As SqlDataAdapter
+        Dim ConsultaAcc As String = Nothing
+
+        Dim DataHot As DataTable
+
+        ' A missing Session("User_CI") throws here, before the Try, so the panels are never
+        ' switched.
+        Dim Cedula = Session("User_CI").ToString()
+
+        ConsultaAcc = "SELECT * FROM dbo.Control_Ficha_Hoteles WHERE Cedula = @Cedula"
+        dataAdapterHot = New SqlDataAdapter(ConsultaAcc, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+        ' The Cedula is bound as a parameter rather than concatenated into the query text.
+        dataAdapterHot.SelectCommand.Parameters.AddWithValue("@Cedula", Cedula)
+        DataHot = New DataTable
+        ' If the query fails, neither panel's visibility is changed, so both keep whatever they
+        ' had before the call.
+        Try
+            dataAdapterHot.Fill(DataHot)
+            ' Any number of matching rows above zero grants access. Duplicates for the same Cedula
+            ' are allowed.
+            If DataHot.Rows.Count > 0 Then
+                pnl_InfoAccseoSlctdID.Visible = False
+                pnl_PageContentID.Visible = True
+            Else
+                pnl_InfoAccseoSlctdID.Visible = True
+                pnl_PageContentID.Visible = False
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Cod. Consecutivo"
+
+    ''' <summary>
+    ''' Saves the request. It resolves the billing code for the selected company and the requesting
+    ''' user's identifier. Then it handles each of the ten guest rows whose checkbox is ticked, and
+    ''' finally builds the Y/N flags for the allowed extra services.
+    ''' </summary>
+    Public Sub GuardarRegistros()
+
+        Dim dataAdapter, dataAdapter2 As SqlDataAdapter
+        ' Set when at least one guest row is ticked. While it stays False, the request is reported
+        ' as not registered.
+        Dim fcs As Boolean = False
+        Dim Cod_select As String = Nothing
+        Dim Cod_Cons As String = Nothing
+        ' Counts the ticked guest rows, from 0 to 10.
+        Dim Resultado As Integer = 0
+        Dim Data_select, Data_select2 As DataTable
+
+        Dim Cod_Fact As String = Nothing
+
+        Dim ConsFacturacion As String = Nothing
+        ConsFacturacion = "select Cod_Facturacion from dbo.Facturacion where Empresa = @Empresa"
+        dataAdapter = New SqlDataAdapter(ConsFacturacion, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+        ' The selected company value is sent as the @Empresa parameter. An empty selection is sent
+        ' as an empty string.
+        dataAdapter.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue.ToString)
+        Data_select = New DataTable
+        Try
+            dataAdapter.Fill(Data_select)
+            ' A company with no Facturacion row makes Rows(0) throw. That lands in the Catch, and
+            ' the whole save stops before any guest row is processed.
+            Cod_Fact = Data_select.Rows(0).Item(0).ToString()
+        Catch ex As Exception
+            ctrModalInfoID.CargarTextModal("Hubo un error en la consulta.")
+            Exit Sub
+        End Try
+
+        ' Holds the Control_Ficha_Hoteles ID when one exists, otherwise the user's Cedula.
+        Dim idhuesped As String = Nothing
+        ' consulta consecitivo
+        Cod_select = "select ID from dbo.Control_Ficha_Hoteles where Cedula = @Cedula"
+        dataAdapter2 = New SqlDataAdapter(Cod_select, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+        ' Session("User_CI") is read outside the Try, so a missing session value throws to the
+        ' caller instead of showing the modal.
+        dataAdapter2.SelectCommand.Parameters.AddWithValue("@Cedula", Session("User_CI").ToString())
+        Data_select2 = New DataTable
+        Try
+            dataAdapter2.Fill(Data_select2)
+            ' A user with no Control_Ficha_Hoteles row falls back to their own Cedula as the guest
+            ' identifier.
+            If (Data_select2.Rows.Count = 0) Then
+                idhuesped = Session("User_CI").ToString()
+            Else
+                idhuesped = Data_select2.Rows(0).Item(0).ToString()
+            End If
+        Catch ex As Exception
+            ctrModalInfoID.CargarTextModal("Hubo un error en la consulta.")
+            Exit Sub
+        End Try
+
+        ' Rows are handled in order from 1 to 10. Each ticked row does its own NivelSecundario
+        ' lookup keyed on that row's identification field.
+        If chkSolicidtudID_01.Checked = True Then
+            Dim trato_x As String = Nothing
+            Dim tipo_x As String = Nothing
+
+            Dim cargar_data As String = Nothing
+            Dim dataAdap_x As SqlDataAdapter
+            Dim dataTab_Th As DataTable
+
+            cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
+            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            ' The row's identification value is bound as a parameter, with its SQL type inferred
+            ' by AddWithValue.
+            dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_01.Value)
+            dataTab_Th = New DataTable
+            Try
+                dataAdap_x.Fill(dataTab_Th)
+                ' A guest missing from NivelSecundario makes Rows(0) throw. The Catch only loads a
+                ' message, so this row is still passed to CodigoConsecutivo and counted below.
+                trato_x = dataTab_Th.Rows(0).Item(0).ToString()
+                tipo_x = dataTab_Th.Rows(0).Item(1).ToString()
+            Catch ex As Exception
+                ctrModalInfoID.CargarTextModal("Hubo un error al consultar los datos del Huesped.")
+            End Try
+
+            CodigoConsecutivo(1, txtCodigoID_01.Text, Cod_Cons)
+            fcs = True
+            Resultado = Resultado + 1
+        End If
+
+        If chkSolicidtudID_02.Checked = True Then
+            Dim trato_x As String = Nothing
+            Dim tipo_x As String = Nothing
+
+            Dim cargar_data As String = Nothing
+            Dim dataAdap_x As SqlDataAdapter
+            Dim dataTab_Th As DataTable
+
+            cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
+            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_02.Value)
+            dataTab_Th = New DataTable
+            Try
+                dataAdap_x.Fill(dataTab_Th)
+                trato_x = dataTab_Th.Rows(0).Item(0).ToString()
+                tipo_x = dataTab_Th.Rows(0).Item(1).ToString()
+            Catch ex As Exception
+                ctrModalInfoID.CargarTextModal("Hubo un error al consultar los datos del Huesped.")
+            End Try
+
+            CodigoConsecutivo(1, txtCodigoID_02.Text, Cod_Cons)
+            fcs = True
+            Resultado = Resultado + 1
+        End If
+
+        If chkSolicidtudID_03.Checked = True Then
+            Dim trato_x As String = Nothing
+            Dim tipo_x As String = Nothing
+
+            Dim cargar_data As String = Nothing
+            Dim dataAdap_x As SqlDataAdapter
+            Dim dataTab_Th As DataTable
+
+            cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
+            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_03.Value)
+            dataTab_Th = New DataTable
+            Try
+                dataAdap_x.Fill(dataTab_Th)
+                trato_x = dataTab_Th.Rows(0).Item(0).ToString()
+                tipo_x = dataTab_Th.Rows(0).Item(1).ToString()
+            Catch ex As Exception
+                ctrModalInfoID.CargarTextModal("Hubo un error al consultar los datos del Huesped.")
+            End Try
+
+            CodigoConsecutivo(1, txtCodigoID_03.Text, Cod_Cons)
+            fcs = True
+            Resultado = Resultado + 1
+        End If
+
+        If chkSolicidtudID_04.Checked = True Then
+            Dim trato_x As String = Nothing
+            Dim tipo_x As String = Nothing
+
+            Dim cargar_data As String = Nothing
+            Dim dataAdap_x As SqlDataAdapter
+            Dim dataTab_Th As DataTable
+
+            cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
+            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_04.Value)
+            dataTab_Th = New DataTable
+            Try
+                dataAdap_x.Fill(dataTab_Th)
+                trato_x = dataTab_Th.Rows(0).Item(0).ToString()
+                tipo_x = dataTab_Th.Rows(0).Item(1).ToString()
+            Catch ex As Exception
+                ctrModalInfoID.CargarTextModal("Hubo un error al consultar los datos del Huesped.")
+            End Try
+
+            CodigoConsecutivo(1, txtCodigoID_04.Text, Cod_Cons)
+            fcs = True
+            Resultado = Resultado + 1
+        End If
+
+        If chkSolicidtudID_05.Checked = True Then
+            Dim trato_x As String = Nothing
+            Dim tipo_x As String = Nothing
+
+            Dim cargar_data As String = Nothing
+            Dim dataAdap_x As SqlDataAdapter
+            Dim dataTab_Th As DataTable
+
+            cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
+            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_05.Value)
+            dataTab_Th = New DataTable
+            Try
+                dataAdap_x.Fill(dataTab_Th)
+                trato_x = dataTab_Th.Rows(0).Item(0).ToString()
+                tipo_x = dataTab_Th.Rows(0).Item(1).ToString()
+            Catch ex As Exception
+                ctrModalInfoID.CargarTextModal("Hubo un error al consultar los datos del Huesped.")
+            End Try
+
+            CodigoConsecutivo(1, txtCodigoID_05.Text, Cod_Cons)
+            fcs = True
+            Resultado = Resultado + 1
+        End If
+
+        If chkSolicidtudID_06.Checked = True Then
+            Dim trato_x As String = Nothing
+            Dim tipo_x As String = Nothing
+
+            Dim cargar_data As String = Nothing
+            Dim dataAdap_x As SqlDataAdapter
+            Dim dataTab_Th As DataTable
+
+            cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
+            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_06.Value)
+            dataTab_Th = New DataTable
+            Try
+                dataAdap_x.Fill(dataTab_Th)
+                trato_x = dataTab_Th.Rows(0).Item(0).ToString()
+                tipo_x = dataTab_Th.Rows(0).Item(1).ToString()
+            Catch ex As Exception
+                ctrModalInfoID.CargarTextModal("Hubo un error al consultar los datos del Huesped.")
+            End Try
+
+            CodigoConsecutivo(1, txtCodigoID_06.Text, Cod_Cons)
+            fcs = True
+            Resultado = Resultado + 1
+        End If
+
+        If chkSolicidtudID_07.Checked = True Then
+            Dim trato_x As String = Nothing
+            Dim tipo_x As String = Nothing
+
+            Dim cargar_data As String = Nothing
+            Dim dataAdap_x As SqlDataAdapter
+            Dim dataTab_Th As DataTable
+
+            cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
+            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_07.Value)
+            dataTab_Th = New DataTable
+            Try
+                dataAdap_x.Fill(dataTab_Th)
+                trato_x = dataTab_Th.Rows(0).Item(0).ToString()
+                tipo_x = dataTab_Th.Rows(0).Item(1).ToString()
+            Catch ex As Exception
+                ctrModalInfoID.CargarTextModal("Hubo un error al consultar los datos del Huesped.")
+            End Try
+
+            CodigoConsecutivo(1, txtCodigoID_07.Text, Cod_Cons)
+            fcs = True
+            Resultado = Resultado + 1
+        End If
+
+        If chkSolicidtudID_08.Checked = True Then
+            Dim trato_x As String = Nothing
+            Dim tipo_x As String = Nothing
+
+            Dim cargar_data As String = Nothing
+            Dim dataAdap_x As SqlDataAdapter
+            Dim dataTab_Th As DataTable
+
+            cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
+            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_08.Value)
+            dataTab_Th = New DataTable
+            Try
+                dataAdap_x.Fill(dataTab_Th)
+                trato_x = dataTab_Th.Rows(0).Item(0).ToString()
+                tipo_x = dataTab_Th.Rows(0).Item(1).ToString()
+            Catch ex As Exception
+                ctrModalInfoID.CargarTextModal("Hubo un error al consultar los datos del Huesped.")
+            End Try
+
+            CodigoConsecutivo(1, txtCodigoID_08.Text, Cod_Cons)
+            fcs = True
+            Resultado = Resultado + 1
+        End If
+
+        If chkSolicidtudID_09.Checked = True Then
+            Dim trato_x As String = Nothing
+            Dim tipo_x As String = Nothing
+
+            Dim cargar_data As String = Nothing
+            Dim dataAdap_x As SqlDataAdapter
+            Dim dataTab_Th As DataTable
+
+            cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
+            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_09.Value)
+            dataTab_Th = New DataTable
+            Try
+                dataAdap_x.Fill(dataTab_Th)
+                trato_x = dataTab_Th.Rows(0).Item(0).ToString()
+                tipo_x = dataTab_Th.Rows(0).Item(1).ToString()
+            Catch ex As Exception
+                ctrModalInfoID.CargarTextModal("Hubo un error al consultar los datos del Huesped.")
+            End Try
+
+            CodigoConsecutivo(1, txtCodigoID_09.Text, Cod_Cons)
+            fcs = True
+            Resultado = Resultado + 1
+        End If
+
+        If chkSolicidtudID_10.Checked = True Then
+            Dim trato_x As String = Nothing
+            Dim tipo_x As String = Nothing
+
+            Dim cargar_data As String = Nothing
+            Dim dataAdap_x As SqlDataAdapter
+            Dim dataTab_Th As DataTable
+
+            cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
+            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_10.Value)
+            dataTab_Th = New DataTable
+            Try
+                dataAdap_x.Fill(dataTab_Th)
+                trato_x = dataTab_Th.Rows(0).Item(0).ToString()
+                tipo_x = dataTab_Th.Rows(0).Item(1).ToString()
+            Catch ex As Exception
+                ctrModalInfoID.CargarTextModal("Hubo un error al consultar los datos del Huesped.")
+            End Try
+
+            CodigoConsecutivo(1, txtCodigoID_10.Text, Cod_Cons)
+            fcs = True
+            Resultado = Resultado + 1
+        End If
+
+        ' This branch is reached only when no guest checkbox was ticked. Lookup errors inside
+        ' ticked rows do not clear fcs.
+        If fcs = False Then
+            ctrModalInfoID.CargarTextModal("Hubo un problema al Registrar la solicitud")
+        Else
+
+            ' Every service flag defaults to "N" and becomes "Y" only when its checkbox is ticked.
+            ' An unticked or missing choice therefore always means the service is not allowed.
+            Dim LlamadasLocV As Char = "N"c
+            Dim LlamadasIntV As Char = "N"c
+            Dim LlamadasNacV As Char = "N"c
+            Dim LavanderiaV As Char = "N"c
+            Dim AlmuerzosV As Char = "N"c
+            Dim CenasV As Char = "N"c
+            Dim BebAlcoholV As Char = "N"c
+            Dim MinibarV As Char = "N"c
+            Dim TrasladosV As Char = "N"c
+            Dim CargosAdicV As Char = "N"c
+            Dim DesayunosV As Char = "N"c
+
+            If Chk_Almuerzos.Checked = True Then
+                AlmuerzosV = "Y"c
+            End If
+
+            If Chk_BebAlcohol.Checked = True Then
+                BebAlcoholV = "Y"c
+            End If
+
+            If Chk_CargosAdic.Checked = True Then
+                CargosAdicV = "Y"c
+            End If
+
+            If Chk_Cenas.Checked = True Then
+                CenasV = "Y"c
+            End If
+
+            If Chk_Lavanderia.Checked = True Then
+                LavanderiaV = "Y"c
+            End If
+
+            If Chk_LlamadasInt.Checked = True Then
+                LlamadasIntV = "Y"c
+            End If
+
+            If Chk_LlamadasLoc.Checked = True Then
+                LlamadasLocV = "Y"c
+            End If
+
+            If Chk_LlamadasNac.Checked = True Then
+                LlamadasNacV = "Y"c
+            End If
+
+            If Chk_Minibar.Checked = True Then
+                MinibarV = "Y"c
+            End If
+
+            If Chk_Traslados.Checked = True Then
+                TrasladosV = "Y"c
+            End If
+
+            If Chk_desayunosID.Checked = True Then
+                DesayunosV = "Y"c
+            End If
+
+            ' One success message is loaded for the whole request, however many guest rows were
+            ' ticked. It is loaded even if some of those rows had guest lookup errors.
+            ctrModalInfoID.CargarTextModal("Registro guardado correctamente.")
+        End If
+
+    End Sub
+
+    Public Sub Actualizar_CodigoConsecutivo()
+
+    End Sub
+
+
+#End Region
+
+#Region "EventChangeRadioButtons"
+    ''' <summary>
+    ''' Each guest row's trip-type change reloads that row's destinations and then its hotels. The
+    ''' first argument is the row number, 1 to 9 here.
+    ''' </summary>
+    Private Sub RbtTipoViajeID_01_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_01.SelectedIndexChanged
+        LlenarDestino(1, RbtTipoViajeID_01.SelectedValue.ToString)
+        ' The destination list is refilled first, because the hotels are loaded from its
+        ' SelectedValue. Reversing the two calls would load hotels for the previously selected
+        ' destination.
+        LlenarHoteles(1, LstDestinoID_01.SelectedValue)
+    End Sub
+
+    Private Sub RbtTipoViajeID_02_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_02.SelectedIndexChanged
+        LlenarDestino(2, RbtTipoViajeID_02.SelectedValue.ToString)
+        LlenarHoteles(2, LstDestinoID_02.SelectedValue)
+    End Sub
+
+    Private Sub RbtTipoViajeID_03_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_03.SelectedIndexChanged
+        LlenarDestino(3, RbtTipoViajeID_03.SelectedValue.ToString)
+        LlenarHoteles(3, LstDestinoID_03.SelectedValue)
+    End Sub
+
+    Private Sub RbtTipoViajeID_04_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_04.SelectedIndexChanged
+        LlenarDestino(4, RbtTipoViajeID_04.SelectedValue.ToString)
+        LlenarHoteles(4, LstDestinoID_04.SelectedValue)
+    End Sub
+
+    Private Sub RbtTipoViajeID_05_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_05.SelectedIndexChanged
+        LlenarDestino(5, RbtTipoViajeID_05.SelectedValue.ToString)
+        LlenarHoteles(5, LstDestinoID_05.SelectedValue)
+    End Sub
+
+    Private Sub RbtTipoViajeID_06_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_06.SelectedIndexChanged
+        LlenarDestino(6, RbtTipoViajeID_06.SelectedValue.ToString)
+        LlenarHoteles(6, LstDestinoID_06.SelectedValue)
+    End Sub
+
+    Private Sub RbtTipoViajeID_07_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_07.SelectedIndexChanged
+        LlenarDestino(7, RbtTipoViajeID_07.SelectedValue.ToString)
+        LlenarHoteles(7, LstDestinoID_07.SelectedValue)
+    End Sub
+
+    Private Sub RbtTipoViajeID_08_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_08.SelectedIndexChanged
+        LlenarDestino(8, RbtTipoViajeID_08.SelectedValue.ToString)
+        LlenarHoteles(8, LstDestinoID_08.SelectedValue)
+    End Sub
+
+    Private Sub RbtTipoViajeID_09_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_09.SelectedIndexChanged
+        LlenarDestino(9, RbtTipoViajeID_09.SelectedValue.ToString)
+        LlenarHoteles(9, LstDestinoID_09.SelectedValue)
+    End Sub
+#End Region
+
+End Class
