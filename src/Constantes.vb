@@ -5,7 +5,7 @@
 Public Module Constantes
 
     'CADENA DE CONEXION A LA BASE DE DATOS
-    Public Const _str_Conexion As String = "Data Source=sqlserver.example;Initial Catalog=TurboSabre;User ID=app_user;Password=YOUR_PASSWORD"
+    Public ReadOnly _str_Conexion As String = System.Configuration.ConfigurationManager.ConnectionStrings("TurboSabre").ConnectionString
 
     'CONSTANTES DE TIPO CONSULTAS
     Enum Tipo_Consulta_Solicitud

@@ -17,7 +17,7 @@ Public Class login1
         '++ Se prepara la sección de acceso a la BD y configuración de las tablas a llenar.
         '++ Se realiza la consulta en la BD
         strQuery = "SELECT * FROM Maestro_Seguridad.dbo.Maestro_Usuarios WHERE int_cedula = @cedula AND str_clave = @clave AND bit_status = 1"
-        Dim dataAdapter As New SqlDataAdapter(strQuery, "Data Source=db-server.example;Initial Catalog=TurboSabre;User ID=<USUARIO_BD>;Password=<CLAVE_BD>")
+        Dim dataAdapter As New SqlDataAdapter(strQuery, constantes._str_Conexion)
         dataAdapter.SelectCommand.Parameters.AddWithValue("@cedula", txt_cedulaID.Value)
         dataAdapter.SelectCommand.Parameters.AddWithValue("@clave", txt_claveID.Value)
         Dim ds As DataTable = New DataTable

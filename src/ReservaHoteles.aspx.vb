@@ -40,7 +40,7 @@ Public Class ReservaHoteles
 
         ' Fill opens and closes the connection built from this string, so no connection is held
         ' between requests.
-        Dim miAdaptadorUsuario As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consulta, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db-user>;Password=<db-password>")
+        Dim miAdaptadorUsuario As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consulta, constantes._str_Conexion)
         Dim tablaUsuarios As DataTable = New DataTable
         Try
             miAdaptadorUsuario.Fill(tablaUsuarios)
@@ -60,7 +60,7 @@ Public Class ReservaHoteles
         Dim año As Integer = Year(Date.Today)
         ' Only reads the last number. Nothing in this class writes Ult_Asist_Tras back.
         consultaC = "select Ultimo from TurboSabre.dbo.Ult_Asist_Tras where Tipo = 'Solicitud'"
-        Dim miAdaptadorC As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consultaC, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db-user>;Password=<db-password>")
+        Dim miAdaptadorC As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consultaC, constantes._str_Conexion)
         Dim tablaC As DataTable = New DataTable
         Dim ListaUsuariosC As Collection = Nothing
         Try
@@ -100,7 +100,7 @@ Public Class ReservaHoteles
         consulta = "select Apellido + ' ' + Nombre AS Nombre, Cargo, Email, Telefono + ' / ' + Celular AS Telefono " & _
                                "from dbo.PERSONAS_AUTORIZADAS_NP " & _
                                "where Empresa = @Empresa"
-        Dim miAdaptador As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consulta, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db-user>;Password=<db-password>")
+        Dim miAdaptador As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consulta, constantes._str_Conexion)
         miAdaptador.SelectCommand.Parameters.AddWithValue("@Empresa", empresaC)
         Dim tabla As DataTable = New DataTable
 
@@ -141,7 +141,7 @@ Public Class ReservaHoteles
                            "from dbo.NivelSecundario " & _
                            "where Empresa = @Empresa " & _
                            "order by Apellido,Nombres"
-        Dim adaptadorH As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strH, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db-user>;Password=<db-password>")
+        Dim adaptadorH As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strH, constantes._str_Conexion)
         adaptadorH.SelectCommand.Parameters.AddWithValue("@Empresa", empresaH)
         Dim tablaH As DataTable = New DataTable
         Try
@@ -173,7 +173,7 @@ Public Class ReservaHoteles
         Else
             strT = "SELECT distinct ciudad as Destino FROM dbo.listado_hoteles where pais <> 'venezuela' order by ciudad"
         End If
-        Dim miAdaptador As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strT, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db-user>;Password=<db-password>")
+        Dim miAdaptador As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strT, constantes._str_Conexion)
         Dim tabla As DataTable = New DataTable
         Try
             miAdaptador.Fill(tabla)
@@ -198,7 +198,7 @@ Public Class ReservaHoteles
                 "where (Empresa = @Empresa) " & _
                 "and (Apellido + ' ' + Nombres = @Huesped) " & _
                 "order by apellido, nombres"
-        Dim adaptadorH As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strH, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db-user>;Password=<db-password>")
+        Dim adaptadorH As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strH, constantes._str_Conexion)
         adaptadorH.SelectCommand.Parameters.AddWithValue("@Empresa", empresaH)
         ' Finds the guest by company plus full-name text. Two guests with the same name return
         ' several rows, and only the first is used.
@@ -221,7 +221,7 @@ Public Class ReservaHoteles
         Dim strH As String = Nothing
         ' Matches on city name alone, so the same name in two countries lists hotels from both.
         strH = "select Nombre from dbo.listado_hoteles where ciudad = @Ciudad"
-        Dim miAdaptador As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strH, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db-user>;Password=<db-password>")
+        Dim miAdaptador As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strH, constantes._str_Conexion)
         miAdaptador.SelectCommand.Parameters.AddWithValue("@Ciudad", LstDestinoID.SelectedValue.ToString())
         Dim tabla As DataTable = New DataTable
         Try
@@ -247,7 +247,7 @@ Public Class ReservaHoteles
         empresaC = lstCorpID.SelectedValue.ToString()
         strC = "select Cargo, Email, Telefono + ' / ' + Celular AS Telefono from dbo.PERSONAS_AUTORIZADAS_NP " &
                 "where Empresa = @Empresa and (Apellido + ' ' + Nombre = @Solicitante) "
-        Dim miAdaptadorS As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strC, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db-user>;Password=<db-password>")
+        Dim miAdaptadorS As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strC, constantes._str_Conexion)
         miAdaptadorS.SelectCommand.Parameters.AddWithValue("@Empresa", empresaC)
         ' Looks the requester up by the same "Apellido Nombre" text bound as the list value.
         miAdaptadorS.SelectCommand.Parameters.AddWithValue("@Solicitante", LstSolicitanteID.SelectedValue)
@@ -384,7 +384,7 @@ Public Class ReservaHoteles
             "@LlamadasInternacionales AS LlamadasInternacionales, @LlamadasNacionales AS LlamadasNacionales, @Lavanderia AS Lavandería, " &
             "@Almuerzos AS Almuerzos, @Cenas AS Cenas, @BebidasAlcoholicas AS BebidasAlcoholicas, @Minibar AS Minibar, " &
             "@Traslados AS Traslados, @CargosAdicionales AS CargosAdicionales"
-        Dim miAdaptador As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consulta, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db-user>;Password=<db-password>")
+        Dim miAdaptador As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consulta, constantes._str_Conexion)
         With miAdaptador.SelectCommand.Parameters
             .AddWithValue("@No_Solicitud", NrSolicitud)
             ' Dates go as text in the current culture format. SQL Server parses them under its own

@@ -11,7 +11,7 @@ Public Class Search_Cliente
         Dim agenciaText As String = context.Request.QueryString("q")
 
         cnn = New System.Data.SqlClient.SqlConnection()
-        cnn.ConnectionString = "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>"
+        cnn.ConnectionString = constantes._str_Conexion
 
         cmd = New System.Data.SqlClient.SqlCommand()
         ' Prefix match on first name only; '%' is appended in SQL, yet a typed % or _ still works

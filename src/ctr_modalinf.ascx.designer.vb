@@ -154,7 +154,7 @@ Partial Public Class ctr_modalinf
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txt_emailID As Global.System.Web.UI.HtmlControls.HtmlInputGenericControl
+    Protected WithEvents txt_emailID As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     '''<summary>
     '''dv_telefonoID control.

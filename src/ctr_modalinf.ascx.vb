@@ -27,7 +27,7 @@ Public Class ctr_modalinf
     Sub Llenar_ListCorporativa()
         Dim strSQLEmpresa As String = Nothing
         strSQLEmpresa = "select EMPRESA from dbo.NIVEL_PRIMARIO where STATUS = 'A' order by EMPRESA asc"
-        Dim myAdapterDestino As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strSQLEmpresa, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db_user>;Password=<db_password>")
+        Dim myAdapterDestino As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strSQLEmpresa, constantes._str_Conexion)
         Dim x = New DataTable()
         Try
             myAdapterDestino.Fill(x)
@@ -102,7 +102,7 @@ Public Class ctr_modalinf
 
         Dim strSQLCedula As String = Nothing
         strSQLCedula = "select * from dbo.NivelSecundario where Identificacion = @Identificacion"
-        Dim myAdapterDestino As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strSQLCedula, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db_user>;Password=<db_password>")
+        Dim myAdapterDestino As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strSQLCedula, constantes._str_Conexion)
         ' A missing identity number is sent as an empty string, so it is looked up like any other
         ' value.
         myAdapterDestino.SelectCommand.Parameters.AddWithValue("@Identificacion", If(CedulaHuesped, ""))

@@ -299,7 +299,7 @@ Partial Public Class solicitud
         Dim Cmdsql As String = Nothing
         Cmdsql = "select EMPRESA from dbo.NIVEL_PRIMARIO where STATUS = 'A' order by EMPRESA asc"
 
-        Dim dataAdapter As New SqlClient.SqlDataAdapter(Cmdsql, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db_user>;Password=<db_password>")
+        Dim dataAdapter As New SqlClient.SqlDataAdapter(Cmdsql, constantes._str_Conexion)
         Dim tabledata As New DataTable()
         Try
             dataAdapter.Fill(tabledata)
@@ -330,7 +330,7 @@ Partial Public Class solicitud
         year_ = Format(dia, "yy")
         Cmdsql = "select Ultimo from TurboSabre.dbo.Ult_Asist_Tras where Tipo = 'Solicitud'"
 
-        Dim dataAdapter As New SqlClient.SqlDataAdapter(Cmdsql, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db_user>;Password=<db_password>")
+        Dim dataAdapter As New SqlClient.SqlDataAdapter(Cmdsql, constantes._str_Conexion)
         Dim tabledata As New DataTable()
         Try
             dataAdapter.Fill(tabledata)
@@ -399,7 +399,7 @@ Partial Public Class solicitud
         YearA = Right(YearA, 2)
         Cmdsql = "select top(1) No_Solicitud from dbo.Solicitud_Hoteles order by No_Solicitud desc"
 
-        Dim dataAdapter As New SqlClient.SqlDataAdapter(Cmdsql, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db_user>;Password=<db_password>")
+        Dim dataAdapter As New SqlClient.SqlDataAdapter(Cmdsql, constantes._str_Conexion)
         Dim tabledata As New DataTable()
         Try
             dataAdapter.Fill(tabledata)
@@ -430,7 +430,7 @@ Partial Public Class solicitud
         Cmdsql = "select Apellido + ' ' + Nombre AS Nombre, Cargo, Email, Telefono + ' / ' + Celular AS Telefono " & _
                  " from dbo.PERSONAS_AUTORIZADAS_NP where Empresa = @Empresa"
 
-        Dim dataAdapter As New SqlClient.SqlDataAdapter(Cmdsql, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<db_user>;Password=<db_password>")
+        Dim dataAdapter As New SqlClient.SqlDataAdapter(Cmdsql, constantes._str_Conexion)
         dataAdapter.SelectCommand.Parameters.AddWithValue("@Empresa", strCorpID)
         Dim tabledata As New DataTable()
         Try

@@ -23,7 +23,7 @@ Partial Public Class solicitud
                     ' match. For example, Apellido "Perez" and Nombres "Ana Maria" give "Perez Ana
                     ' Maria".
                     strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_01 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+                    Dim sdaCedula_01 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
                     sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_01.SelectedValue)
                     Dim dtCedula_01 As DataTable = New DataTable()
@@ -36,7 +36,7 @@ Partial Public Class solicitud
 
                 Case 2
                     strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_01 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+                    Dim sdaCedula_01 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
                     sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_02.SelectedValue)
                     Dim dtCedula_01 As DataTable = New DataTable()
@@ -45,7 +45,7 @@ Partial Public Class solicitud
 
                 Case 3
                     strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_01 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+                    Dim sdaCedula_01 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
                     sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_03.SelectedValue)
                     Dim dtCedula_01 As DataTable = New DataTable()
@@ -54,7 +54,7 @@ Partial Public Class solicitud
 
                 Case 4
                     strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_04 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+                    Dim sdaCedula_04 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
                     sdaCedula_04.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_04.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_04.SelectedValue)
                     Dim dtCedula_04 As DataTable = New DataTable()
@@ -63,7 +63,7 @@ Partial Public Class solicitud
 
                 Case 5
                     strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_05 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+                    Dim sdaCedula_05 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
                     sdaCedula_05.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_05.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_05.SelectedValue)
                     Dim dtCedula_05 As DataTable = New DataTable()
@@ -72,7 +72,7 @@ Partial Public Class solicitud
 
                 Case 6
                     strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_06 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+                    Dim sdaCedula_06 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
                     sdaCedula_06.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_06.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_06.SelectedValue)
                     Dim dtCedula_06 As DataTable = New DataTable()
@@ -81,7 +81,7 @@ Partial Public Class solicitud
 
                 Case 7
                     strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_07 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+                    Dim sdaCedula_07 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
                     sdaCedula_07.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_07.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_07.SelectedValue)
                     Dim dtCedula_07 As DataTable = New DataTable()
@@ -90,7 +90,7 @@ Partial Public Class solicitud
 
                 Case 8
                     strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_08 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+                    Dim sdaCedula_08 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
                     sdaCedula_08.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_08.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_08.SelectedValue)
                     Dim dtCedula_08 As DataTable = New DataTable()
@@ -99,7 +99,7 @@ Partial Public Class solicitud
 
                 Case 9
                     strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_09 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+                    Dim sdaCedula_09 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
                     sdaCedula_09.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_09.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_09.SelectedValue)
                     Dim dtCedula_09 As DataTable = New DataTable()
@@ -108,7 +108,7 @@ Partial Public Class solicitud
 
                 Case 10
                     strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_10 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+                    Dim sdaCedula_10 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
                     sdaCedula_10.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_10.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_10.SelectedValue)
                     Dim dtCedula_10 As DataTable = New DataTable()
@@ -120,7 +120,7 @@ Partial Public Class solicitud
                     ' The Huesped column gives each list its value and text. Cedula (column 1) is
                     ' read only to preset the ID boxes below.
                     strig_Query1 = "select Apellido + ' ' + Nombres AS Huesped, Identificacion as Cedula from dbo.NivelSecundario where Empresa = @Empresa order by Apellido,Nombres"
-                    Dim sdaHuesped As SqlDataAdapter = New SqlDataAdapter(strig_Query1, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+                    Dim sdaHuesped As SqlDataAdapter = New SqlDataAdapter(strig_Query1, constantes._str_Conexion)
                     sdaHuesped.SelectCommand.Parameters.AddWithValue("@Empresa", strig_CorpID)
                     Dim dtHuesped As DataTable = New DataTable()
                     sdaHuesped.Fill(dtHuesped)
@@ -223,7 +223,7 @@ Partial Public Class solicitud
 
         ' The adapter is built outside the Try, so an error while building it reaches the caller
         ' instead of the modal. Only Fill and the binding are guarded.
-        Dim sdaDestino As SqlDataAdapter = New SqlDataAdapter(strig_Query, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+        Dim sdaDestino As SqlDataAdapter = New SqlDataAdapter(strig_Query, constantes._str_Conexion)
         Dim dtDestino As DataTable = New DataTable()
 
         Try
@@ -364,7 +364,7 @@ Partial Public Class solicitud
         Dim strig_Query1 As String = Nothing
 
         strig_Query1 = "select Nombre from dbo.listado_hoteles where ciudad = @Ciudad"
-        Dim sdaHoteles As SqlDataAdapter = New SqlDataAdapter(strig_Query1, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+        Dim sdaHoteles As SqlDataAdapter = New SqlDataAdapter(strig_Query1, constantes._str_Conexion)
         ' AddWithValue with Nothing leaves the parameter without a value, and the command then
         ' fails for a missing parameter. Passing an empty string instead keeps the query valid. An
         ' empty string matches no named city, so the list ends up with the placeholder.

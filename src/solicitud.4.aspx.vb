@@ -207,7 +207,7 @@ Partial Public Class solicitud
         Dim Cedula = Session("User_CI").ToString()
 
         ConsultaAcc = "SELECT * FROM dbo.Control_Ficha_Hoteles WHERE Cedula = @Cedula"
-        dataAdapterHot = New SqlDataAdapter(ConsultaAcc, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+        dataAdapterHot = New SqlDataAdapter(ConsultaAcc, constantes._str_Conexion)
         ' The Cedula is bound as a parameter rather than concatenated into the query text.
         dataAdapterHot.SelectCommand.Parameters.AddWithValue("@Cedula", Cedula)
         DataHot = New DataTable
@@ -254,7 +254,7 @@ Partial Public Class solicitud
 
         Dim ConsFacturacion As String = Nothing
         ConsFacturacion = "select Cod_Facturacion from dbo.Facturacion where Empresa = @Empresa"
-        dataAdapter = New SqlDataAdapter(ConsFacturacion, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+        dataAdapter = New SqlDataAdapter(ConsFacturacion, constantes._str_Conexion)
         ' The selected company value is sent as the @Empresa parameter. An empty selection is sent
         ' as an empty string.
         dataAdapter.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue.ToString)
@@ -273,7 +273,7 @@ Partial Public Class solicitud
         Dim idhuesped As String = Nothing
         ' consulta consecitivo
         Cod_select = "select ID from dbo.Control_Ficha_Hoteles where Cedula = @Cedula"
-        dataAdapter2 = New SqlDataAdapter(Cod_select, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+        dataAdapter2 = New SqlDataAdapter(Cod_select, constantes._str_Conexion)
         ' Session("User_CI") is read outside the Try, so a missing session value throws to the
         ' caller instead of showing the modal.
         dataAdapter2.SelectCommand.Parameters.AddWithValue("@Cedula", Session("User_CI").ToString())
@@ -303,7 +303,7 @@ Partial Public Class solicitud
             Dim dataTab_Th As DataTable
 
             cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
-            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x = New SqlDataAdapter(cargar_data, constantes._str_Conexion)
             ' The row's identification value is bound as a parameter, with its SQL type inferred
             ' by AddWithValue.
             dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_01.Value)
@@ -332,7 +332,7 @@ Partial Public Class solicitud
             Dim dataTab_Th As DataTable
 
             cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
-            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x = New SqlDataAdapter(cargar_data, constantes._str_Conexion)
             dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_02.Value)
             dataTab_Th = New DataTable
             Try
@@ -357,7 +357,7 @@ Partial Public Class solicitud
             Dim dataTab_Th As DataTable
 
             cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
-            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x = New SqlDataAdapter(cargar_data, constantes._str_Conexion)
             dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_03.Value)
             dataTab_Th = New DataTable
             Try
@@ -382,7 +382,7 @@ Partial Public Class solicitud
             Dim dataTab_Th As DataTable
 
             cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
-            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x = New SqlDataAdapter(cargar_data, constantes._str_Conexion)
             dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_04.Value)
             dataTab_Th = New DataTable
             Try
@@ -407,7 +407,7 @@ Partial Public Class solicitud
             Dim dataTab_Th As DataTable
 
             cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
-            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x = New SqlDataAdapter(cargar_data, constantes._str_Conexion)
             dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_05.Value)
             dataTab_Th = New DataTable
             Try
@@ -432,7 +432,7 @@ Partial Public Class solicitud
             Dim dataTab_Th As DataTable
 
             cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
-            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x = New SqlDataAdapter(cargar_data, constantes._str_Conexion)
             dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_06.Value)
             dataTab_Th = New DataTable
             Try
@@ -457,7 +457,7 @@ Partial Public Class solicitud
             Dim dataTab_Th As DataTable
 
             cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
-            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x = New SqlDataAdapter(cargar_data, constantes._str_Conexion)
             dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_07.Value)
             dataTab_Th = New DataTable
             Try
@@ -482,7 +482,7 @@ Partial Public Class solicitud
             Dim dataTab_Th As DataTable
 
             cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
-            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x = New SqlDataAdapter(cargar_data, constantes._str_Conexion)
             dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_08.Value)
             dataTab_Th = New DataTable
             Try
@@ -507,7 +507,7 @@ Partial Public Class solicitud
             Dim dataTab_Th As DataTable
 
             cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
-            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x = New SqlDataAdapter(cargar_data, constantes._str_Conexion)
             dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_09.Value)
             dataTab_Th = New DataTable
             Try
@@ -532,7 +532,7 @@ Partial Public Class solicitud
             Dim dataTab_Th As DataTable
 
             cargar_data = "select Trato,Tipo from dbo.NivelSecundario where Identificacion = @Identificacion"
-            dataAdap_x = New SqlDataAdapter(cargar_data, "Data Source=dbserver.example;Initial Catalog=TurboSabre;User ID=<user>;Password=<password>")
+            dataAdap_x = New SqlDataAdapter(cargar_data, constantes._str_Conexion)
             dataAdap_x.SelectCommand.Parameters.AddWithValue("@Identificacion", txt_CedulaID_10.Value)
             dataTab_Th = New DataTable
             Try

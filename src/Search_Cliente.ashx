@@ -1,0 +1,1 @@
+<%@ WebHandler Class="SelvoTor.Search_Cliente" %>

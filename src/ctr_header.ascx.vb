@@ -1,0 +1,4 @@
+Public Class ctr_header
+    Inherits System.Web.UI.UserControl
+
+End Class

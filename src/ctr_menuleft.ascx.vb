@@ -1,0 +1,4 @@
+Public Class ctr_menuleft
+    Inherits System.Web.UI.UserControl
+
+End Class
