@@ -3,6 +3,7 @@ Imports System.Web.UI.WebControls
 
 Public Class login1
     Inherits System.Web.UI.Page
+    Dim objRequest As New Request
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
     End Sub
@@ -37,6 +38,20 @@ Public Class login1
             Exit Sub
         End Try
 
+    End Sub
+
+    Private Sub btn_registroID_ServerClick(sender As Object, e As EventArgs) Handles btn_registroID.ServerClick
+        If txt_nvaClaveID.Text = txt_rpt_nvaClaveID.Text Then
+            Try
+                If objRequest.RegistrarUsers(txt_cedulaID.Value, txt_nvaClaveID.Text, Now.ToString("yyyy-MM-dd HH:mm:ss"), True) = constantes.Registro.OK Then
+                    ctrNotificacionID.Notificaciones(1, "Usuario registrado correctamente.")
+                Else
+                    ctrNotificacionID.Notificaciones(3, "No se pudo registrar el usuario: la cédula ya está registrada.")
+                End If
+            Catch ex As Exception
+                ctrNotificacionID.Notificaciones(3, "Excepción en el sistema. Contacte al departamento de sistemas/Desarrollos.")
+            End Try
+        End If
     End Sub
 
     Private Sub txt_rpt_nvaClaveID_TextChanged(sender As Object, e As EventArgs) Handles txt_rpt_nvaClaveID.TextChanged

@@ -1,14 +1,14 @@
 <%@ Control AutoEventWireup="false" Inherits="SelvoTor.ctr_modalinf" %>
 <div id="pnl_modalfadeID" runat="server" visible="false" class="modal-fondo"></div>
 <div id="pnl_modalID" runat="server" visible="false" class="modal">
-    <button id="btn_imgCerrarID" runat="server" type="submit">X</button>
+    <button id="btn_imgCerrarID" runat="server" type="button">X</button>
     <div id="pnl_modal_indfoID" runat="server">
         <p><asp:Label ID="lblbodymdlID" runat="server" /></p>
-        <button id="btn_OkID" runat="server" type="submit">OK</button>
-        <button id="btn_cerrarID" runat="server" type="submit">Cerrar</button>
+        <button id="btn_OkID" runat="server" type="button">OK</button>
+        <button id="btn_cerrarID" runat="server" type="button">Cerrar</button>
     </div>
     <div id="pnl_modalHuespedID" runat="server">
-        <h3>Nuevo huésped <button id="btn_CerrarNewHuespedID" runat="server" type="submit">X</button></h3>
+        <h3>Nuevo huésped <button id="btn_CerrarNewHuespedID" runat="server" type="button">X</button></h3>
         <div id="pnl_addHuespedID" runat="server">
             <p>Nombre: <input id="txt_NewHpdNameID" runat="server" type="text" /></p>
             <div id="dv_apellidoID" runat="server">Apellido: <input id="txt_NewHpdApellID" runat="server" type="text" /></div>
@@ -48,7 +48,7 @@
         </div>
         <div id="dv_Notificaion_ErrorID" runat="server"><span id="txtNotf_errorID" runat="server"></span></div>
         <div id="dv_notificacion_okID" runat="server"><span id="txtNotf_okID" runat="server"></span></div>
-        <button id="btn_HuespCaclrID" runat="server" type="submit">Cancelar</button>
-        <button id="btn_HuespGuardarID" runat="server" type="submit">Guardar</button>
+        <button id="btn_HuespCaclrID" runat="server" type="button">Cancelar</button>
+        <button id="btn_HuespGuardarID" runat="server" type="button">Guardar</button>
     </div>
 </div>

@@ -7,7 +7,7 @@
         <h2>Ingreso</h2>
         <p>Cédula: <input id="txt_cedulaID" runat="server" type="text" /></p>
         <p>Clave: <input id="txt_claveID" runat="server" type="password" /></p>
-        <p><button id="btn_loginID" runat="server" type="submit">Ingresar</button></p>
+        <p><button id="btn_loginID" runat="server" type="button">Ingresar</button></p>
     </form>
 </body>
 </html>

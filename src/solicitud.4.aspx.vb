@@ -319,6 +319,7 @@ Partial Public Class solicitud
             End Try
 
             CodigoConsecutivo(1, txtCodigoID_01.Text, Cod_Cons)
+            objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_01.SelectedValue, tipo_x, txt_CedulaID_01.Value, LstDestinoID_01.SelectedValue, txtFecindtsPxID_01.Text, txtFecoutdtsPxID_01.Text, LstHotelID_01.SelectedValue, LstTipoHbtID_01.SelectedValue, RbtTipoViajeID_01.SelectedValue)
             fcs = True
             Resultado = Resultado + 1
         End If
@@ -344,6 +345,7 @@ Partial Public Class solicitud
             End Try
 
             CodigoConsecutivo(1, txtCodigoID_02.Text, Cod_Cons)
+            objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_02.SelectedValue, tipo_x, txt_CedulaID_02.Value, LstDestinoID_02.SelectedValue, txtFecindtsPxID_02.Text, txtFecoutdtsPxID_02.Text, LstHotelID_02.SelectedValue, LstTipoHbtID_02.SelectedValue, RbtTipoViajeID_02.SelectedValue)
             fcs = True
             Resultado = Resultado + 1
         End If
@@ -369,6 +371,7 @@ Partial Public Class solicitud
             End Try
 
             CodigoConsecutivo(1, txtCodigoID_03.Text, Cod_Cons)
+            objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_03.SelectedValue, tipo_x, txt_CedulaID_03.Value, LstDestinoID_03.SelectedValue, txtFecindtsPxID_03.Text, txtFecoutdtsPxID_03.Text, LstHotelID_03.SelectedValue, LstTipoHbtID_03.SelectedValue, RbtTipoViajeID_03.SelectedValue)
             fcs = True
             Resultado = Resultado + 1
         End If
@@ -394,6 +397,7 @@ Partial Public Class solicitud
             End Try
 
             CodigoConsecutivo(1, txtCodigoID_04.Text, Cod_Cons)
+            objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_04.SelectedValue, tipo_x, txt_CedulaID_04.Value, LstDestinoID_04.SelectedValue, txtFecindtsPxID_04.Text, txtFecoutdtsPxID_04.Text, LstHotelID_04.SelectedValue, LstTipoHbtID_04.SelectedValue, RbtTipoViajeID_04.SelectedValue)
             fcs = True
             Resultado = Resultado + 1
         End If
@@ -419,6 +423,7 @@ Partial Public Class solicitud
             End Try
 
             CodigoConsecutivo(1, txtCodigoID_05.Text, Cod_Cons)
+            objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_05.SelectedValue, tipo_x, txt_CedulaID_05.Value, LstDestinoID_05.SelectedValue, txtFecindtsPxID_05.Text, txtFecoutdtsPxID_05.Text, LstHotelID_05.SelectedValue, LstTipoHbtID_05.SelectedValue, RbtTipoViajeID_05.SelectedValue)
             fcs = True
             Resultado = Resultado + 1
         End If
@@ -444,6 +449,7 @@ Partial Public Class solicitud
             End Try
 
             CodigoConsecutivo(1, txtCodigoID_06.Text, Cod_Cons)
+            objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_06.SelectedValue, tipo_x, txt_CedulaID_06.Value, LstDestinoID_06.SelectedValue, txtFecindtsPxID_06.Text, txtFecoutdtsPxID_06.Text, LstHotelID_06.SelectedValue, LstTipoHbtID_06.SelectedValue, RbtTipoViajeID_06.SelectedValue)
             fcs = True
             Resultado = Resultado + 1
         End If
@@ -469,6 +475,7 @@ Partial Public Class solicitud
             End Try
 
             CodigoConsecutivo(1, txtCodigoID_07.Text, Cod_Cons)
+            objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_07.SelectedValue, tipo_x, txt_CedulaID_07.Value, LstDestinoID_07.SelectedValue, txtFecindtsPxID_07.Text, txtFecoutdtsPxID_07.Text, LstHotelID_07.SelectedValue, LstTipoHbtID_07.SelectedValue, RbtTipoViajeID_07.SelectedValue)
             fcs = True
             Resultado = Resultado + 1
         End If
@@ -494,6 +501,7 @@ Partial Public Class solicitud
             End Try
 
             CodigoConsecutivo(1, txtCodigoID_08.Text, Cod_Cons)
+            objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_08.SelectedValue, tipo_x, txt_CedulaID_08.Value, LstDestinoID_08.SelectedValue, txtFecindtsPxID_08.Text, txtFecoutdtsPxID_08.Text, LstHotelID_08.SelectedValue, LstTipoHbtID_08.SelectedValue, RbtTipoViajeID_08.SelectedValue)
             fcs = True
             Resultado = Resultado + 1
         End If
@@ -519,6 +527,7 @@ Partial Public Class solicitud
             End Try
 
             CodigoConsecutivo(1, txtCodigoID_09.Text, Cod_Cons)
+            objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_09.SelectedValue, tipo_x, txt_CedulaID_09.Value, LstDestinoID_09.SelectedValue, txtFecindtsPxID_09.Text, txtFecoutdtsPxID_09.Text, LstHotelID_09.SelectedValue, LstTipoHbtID_09.SelectedValue, RbtTipoViajeID_09.SelectedValue)
             fcs = True
             Resultado = Resultado + 1
         End If
@@ -544,6 +553,7 @@ Partial Public Class solicitud
             End Try
 
             CodigoConsecutivo(1, txtCodigoID_10.Text, Cod_Cons)
+            objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_10.SelectedValue, tipo_x, txt_CedulaID_10.Value, LstDestinoID_10.SelectedValue, txtFecindtsPxID_10.Text, txtFecoutdtsPxID_10.Text, LstHotelID_10.SelectedValue, LstTipoHbtID_10.SelectedValue, RbtTipoViajeID_10.SelectedValue)
             fcs = True
             Resultado = Resultado + 1
         End If
@@ -614,13 +624,28 @@ Partial Public Class solicitud
 
             ' One success message is loaded for the whole request, however many guest rows were
             ' ticked. It is loaded even if some of those rows had guest lookup errors.
-            ctrModalInfoID.CargarTextModal("Registro guardado correctamente.")
+            If objRequest.RegistrarSolicitud(lbl_nroPlanillaID.Text, txtFechaSolicitud.Text, lstCorpID.SelectedValue, Cod_Fact, idhuesped, LstSolicitanteID.SelectedValue, txtEmailID.Value, txtCargoID.Value, txtTelefonoID.Value, txtObservacionesID.Value, LstDestinoID_01.SelectedValue, txtFecindtsPxID_01.Text, txtFecoutdtsPxID_01.Text, String.Empty, LlamadasLocV, LlamadasIntV, LlamadasNacV, LavanderiaV, AlmuerzosV, CenasV, BebAlcoholV, MinibarV, TrasladosV, CargosAdicV, Resultado, DesayunosV) Then
+                Actualizar_CodigoConsecutivo()
+                ctrModalInfoID.CargarTextModal("Registro guardado correctamente.")
+            Else
+                ctrModalInfoID.CargarTextModal("Hubo un problema al Registrar la solicitud")
+            End If
         End If
 
     End Sub
 
     Public Sub Actualizar_CodigoConsecutivo()
+        Dim Cmdsql As String = Nothing
+        Cmdsql = "update TurboSabre.dbo.Ult_Asist_Tras set Ultimo = Ultimo + 1 where Tipo = @Tipo"
 
+        Dim dataAdapter As New SqlDataAdapter(Cmdsql, constantes._str_Conexion)
+        dataAdapter.SelectCommand.Parameters.AddWithValue("@Tipo", "Solicitud")
+        Dim tabledata As New DataTable()
+        Try
+            dataAdapter.Fill(tabledata)
+        Catch ex As Exception
+
+        End Try
     End Sub
 
 

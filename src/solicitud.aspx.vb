@@ -31,11 +31,12 @@ Partial Public Class solicitud
 
             Else
                 CargaVariables()
+                ValidarAccesoSolicitud()
             End If
         Else
             ' Redirect ends the response by default, so none of the page code after this runs for
             ' a signed-out user.
-            Response.Redirect("login.aspx")
+            Response.Redirect("Login1.aspx")
         End If
     End Sub
 
