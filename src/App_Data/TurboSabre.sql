@@ -13,14 +13,14 @@ CREATE TABLE SolicitudHoteles (No_Solicitud VARCHAR(20), FechaSolicitud VARCHAR(
 CREATE TABLE SolicitudHoteles_Huespedes (ID_SolicitudHoteles VARCHAR(20), No_Solicitud VARCHAR(20), Trato VARCHAR(10), Nombres VARCHAR(100), Tipo VARCHAR(30), Identificacion VARCHAR(20), Destino VARCHAR(60), Check_In VARCHAR(30), Check_Out VARCHAR(30), Hotel VARCHAR(100), TipoHabitacion VARCHAR(30), TipoViaje CHAR(1));
 
 -- Sample rows (invented).
-INSERT INTO NIVEL_PRIMARIO VALUES ('Petroandina C.A.', 'A');
+INSERT INTO NIVEL_PRIMARIO VALUES ('Andina Petroleo C.A.', 'A');
 INSERT INTO NIVEL_PRIMARIO VALUES ('Inversiones Caribe S.A.', 'A');
 INSERT INTO NIVEL_PRIMARIO VALUES ('Transportes Llanos C.A.', 'I');
-INSERT INTO PERSONAS_AUTORIZADAS_NP VALUES ('Petroandina C.A.', 'Gonzalez', 'Maria', 'Gerente de Viajes', 'mgonzalez@petroandina.example', '0212-5550101', '0414-5550101');
-INSERT INTO PERSONAS_AUTORIZADAS_NP VALUES ('Petroandina C.A.', 'Ramirez', 'Jose', 'Asistente', 'jramirez@petroandina.example', NULL, '0412-5550202');
+INSERT INTO PERSONAS_AUTORIZADAS_NP VALUES ('Andina Petroleo C.A.', 'Gonzalez', 'Maria', 'Gerente de Viajes', 'mgonzalez@andinapetroleo.example', '0212-5550101', '0414-5550101');
+INSERT INTO PERSONAS_AUTORIZADAS_NP VALUES ('Andina Petroleo C.A.', 'Ramirez', 'Jose', 'Asistente', 'jramirez@andinapetroleo.example', NULL, '0412-5550202');
 INSERT INTO PERSONAS_AUTORIZADAS_NP VALUES ('Inversiones Caribe S.A.', 'Lopez', 'Mariana', 'Coordinadora', 'mlopez@caribe.example', '0261-5550303', '0416-5550303');
-INSERT INTO NivelSecundario (Empresa, Apellido, Nombres, Identificacion, Trato, Tipo) VALUES ('Petroandina C.A.', 'Perez', 'Ana', 'V-12345678', 'Sra.', 'Empleado');
-INSERT INTO NivelSecundario (Empresa, Apellido, Nombres, Identificacion, Trato, Tipo) VALUES ('Petroandina C.A.', 'Rojas', 'Luis', 'V-14567890', 'Sr.', 'Empleado');
+INSERT INTO NivelSecundario (Empresa, Apellido, Nombres, Identificacion, Trato, Tipo) VALUES ('Andina Petroleo C.A.', 'Perez', 'Ana', 'V-12345678', 'Sra.', 'Empleado');
+INSERT INTO NivelSecundario (Empresa, Apellido, Nombres, Identificacion, Trato, Tipo) VALUES ('Andina Petroleo C.A.', 'Rojas', 'Luis', 'V-14567890', 'Sr.', 'Empleado');
 INSERT INTO NivelSecundario (Empresa, Apellido, Nombres, Identificacion, Trato, Tipo) VALUES ('Inversiones Caribe S.A.', 'Mendoza', 'Pedro', 'V-9876543', 'Sr.', 'Gerente');
 INSERT INTO listado_hoteles VALUES ('Hotel Avila', 'Caracas', 'venezuela');
 INSERT INTO listado_hoteles VALUES ('Hotel Tamanaco', 'Caracas', 'venezuela');
@@ -28,6 +28,6 @@ INSERT INTO listado_hoteles VALUES ('Hotel Kristoff', 'Maracaibo', 'venezuela');
 INSERT INTO listado_hoteles VALUES ('Hotel Tequendama', 'Bogota', 'colombia');
 INSERT INTO listado_hoteles VALUES ('Hotel Prado', 'Madrid', 'espana');
 INSERT INTO Ult_Asist_Tras VALUES ('Solicitud', 41);
-INSERT INTO Facturacion VALUES ('Petroandina C.A.', 'FAC-001');
+INSERT INTO Facturacion VALUES ('Andina Petroleo C.A.', 'FAC-001');
 INSERT INTO Control_Ficha_Hoteles VALUES (7, '12345678');
 INSERT INTO Maestro_Usuarios VALUES (12345678, 'clave123', '2026-01-05 09:00:00', 1, 1);
