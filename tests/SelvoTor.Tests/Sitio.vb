@@ -37,7 +37,7 @@ Public Class Sitio
         Proceso.BeginOutputReadLine()
         Proceso.BeginErrorReadLine()
         Using http As New HttpClient()
-            For i = 1 To 240
+            For i = 1 To 600
                 Try
                     If http.GetAsync(Url & "Test_register.aspx").Result.IsSuccessStatusCode Then Exit Sub
                 Catch ex As Exception
