@@ -622,8 +622,8 @@ Partial Public Class solicitud
                 DesayunosV = "Y"c
             End If
 
-            ' One success message is loaded for the whole request, however many guest rows were
-            ' ticked. It is loaded even if some of those rows had guest lookup errors.
+            ' One message is loaded for the whole request, however many guest rows were ticked. It
+            ' follows the stored request only, even if some of those rows had guest lookup errors.
             If objRequest.RegistrarSolicitud(lbl_nroPlanillaID.Text, txtFechaSolicitud.Text, lstCorpID.SelectedValue, Cod_Fact, idhuesped, LstSolicitanteID.SelectedValue, txtEmailID.Value, txtCargoID.Value, txtTelefonoID.Value, txtObservacionesID.Value, LstDestinoID_01.SelectedValue, txtFecindtsPxID_01.Text, txtFecoutdtsPxID_01.Text, String.Empty, LlamadasLocV, LlamadasIntV, LlamadasNacV, LavanderiaV, AlmuerzosV, CenasV, BebAlcoholV, MinibarV, TrasladosV, CargosAdicV, Resultado, DesayunosV) Then
                 Actualizar_CodigoConsecutivo()
                 ctrModalInfoID.CargarTextModal("Registro guardado correctamente.")
