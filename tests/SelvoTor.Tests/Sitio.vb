@@ -81,6 +81,7 @@ Public Class Sitio
     Public Sub Dispose() Implements IDisposable.Dispose
         Proceso.Kill(True)
         Proceso.WaitForExit()
+        Directory.Delete(Path.GetDirectoryName(DbFile), True)
     End Sub
 End Class
 
