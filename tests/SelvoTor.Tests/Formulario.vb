@@ -31,7 +31,7 @@ Public Class Formulario
     Public Sub Job06_PrimeraCarga()
         Sitio.Sql("UPDATE Ult_Asist_Tras SET Ultimo = 41")
         Dim b = Abierto()
-        Assert.Equal(Date.Today.ToString("dd/MM/yyyy"), b.Texto("txtFechaSolicitud"))
+        Assert.Equal(Date.Today.ToString("d", New System.Globalization.CultureInfo("es-VE")), b.Texto("txtFechaSolicitud"))
         Assert.Equal({"Andina Petroleo C.A.", "Inversiones Caribe S.A."}, b.Opciones("lstCorpID"))
         Assert.Equal("10042-" & Yy, b.Texto("lbl_nroPlanillaID"))
         Assert.Equal(Anio & "00001", b.Texto("txtCodigoID_01"))

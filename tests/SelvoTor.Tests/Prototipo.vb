@@ -18,7 +18,7 @@ Public Class Prototipo
     Public Sub Job17_PrimeraCarga()
         Sitio.Sql("UPDATE Ult_Asist_Tras SET Ultimo = 41")
         Dim b = Abierto()
-        Assert.Equal(Date.Today.ToString("dd/MM/yyyy"), b.Texto("txtFechaSolicitud"))
+        Assert.Equal(Date.Today.ToString("d", New System.Globalization.CultureInfo("es-VE")), b.Texto("txtFechaSolicitud"))
         Assert.Equal({"Andina Petroleo C.A.", "Inversiones Caribe S.A."}, b.Opciones("lstCorpID"))
         Assert.Equal(Date.Today.Year & "00042", b.Texto("txtCodigoID"))
         Assert.Equal({"Gonzalez Maria", "Ramirez Jose"}, b.Opciones("LstSolicitanteID"))
@@ -79,7 +79,7 @@ Public Class Prototipo
         Assert.True(m.Success, b.Html)
         b.Enviar(calendario, ("__EVENTARGUMENT", m.Groups(1).Value))
         Assert.DoesNotContain("id=""" & calendario & """", b.Html)
-        Return Date.Today.AddDays(dia - Date.Today.Day).ToString("dd/MM/yyyy")
+        Return Date.Today.AddDays(dia - Date.Today.Day).ToString("d", New System.Globalization.CultureInfo("es-VE"))
     End Function
 
     <Fact>
