@@ -137,10 +137,9 @@ Partial Public Class solicitud
 
         ' The requester is matched on Apellido + ' ' + Nombre, so the values in LstSolicitanteID
         ' must be built the same way, surname, one space, first name, or no row comes back.
-        ' Telefono is built as phone and mobile joined by " / ", e.g. "555-1234 / 555-9876"; under
-        ' SQL Server's default null concatenation a NULL in either column makes the whole value
-        ' NULL.
-        strSqlConsulta = "select Cargo, Email, Telefono + ' / ' + Celular AS Telefono" _
+        ' Telefono is built as phone and mobile joined by " / ", e.g. "555-1234 / 555-9876", or
+        ' the one of the two that is stored; it is NULL only when both are.
+        strSqlConsulta = "select Cargo, Email, COALESCE(Telefono + ' / ' + Celular, Telefono, Celular) AS Telefono" _
                             & " from dbo.PERSONAS_AUTORIZADAS_NP" _
                             & " where Empresa = @Empresa" _
                             & " and (Apellido + ' ' + Nombre = @Solicitante) "
@@ -179,7 +178,12 @@ Partial Public Class solicitud
             End If
 
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            ' No row for this requester, or a failed query: the boxes are emptied and the modal
+            ' tells the user.
+            txtCargoID.Value = Nothing
+            txtEmailID.Value = Nothing
+            txtTelefonoID.Value = Nothing
+            ctrModalInfoID.CargarTextModal("Hubo un error en la consulta.")
         End Try
 
     End Sub

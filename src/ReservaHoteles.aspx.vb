@@ -51,7 +51,7 @@ Public Class ReservaHoteles
             lstCorpID.DataBind()
         Catch ex As Exception
             ' Runs only when the query or the binding throws.
-            lstCorpID.SelectedValue = "No hay Datos"
+            lstCorpID.Items.Insert(0, "No hay Datos")
         End Try
     End Sub
     Public Sub CodigoConsecutivo()
@@ -66,7 +66,7 @@ Public Class ReservaHoteles
         Try
             miAdaptadorC.Fill(tablaC)
             ' Integer from the text of the first cell. An empty table or a non-numeric value
-            ' throws and goes to the Catch, leaving txtCodigoID unset.
+            ' throws and goes to the Catch, leaving txtCodigoID unset and telling the user.
             nroSolC = tablaC.Rows(0)(0).ToString()
             nroSolC = nroSolC + 1
             ' The number is padded to five digits after the four-digit year. Ultimo 41 becomes 42,
@@ -85,7 +85,7 @@ Public Class ReservaHoteles
                     txtCodigoID.Text = año & "" & nroSolC
             End Select
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            ClientScript.RegisterStartupScript(Me.GetType(), "aviso", "alert('Hubo un error en la consulta.');", True)
         End Try
 
     End Sub
@@ -96,8 +96,8 @@ Public Class ReservaHoteles
         empresaC = lstCorpID.SelectedValue.ToString()
         ' The "Apellido Nombre" text is the list value and is matched again by
         ' LstSolicitanteID_SelectedIndexChanged, so both expressions must change together. If
-        ' Telefono or Celular is NULL, the concatenation is NULL and ToString gives "".
-        consulta = "select Apellido + ' ' + Nombre AS Nombre, Cargo, Email, Telefono + ' / ' + Celular AS Telefono " & _
+        ' Telefono or Celular is NULL, the other one is shown; if both are, ToString gives "".
+        consulta = "select Apellido + ' ' + Nombre AS Nombre, Cargo, Email, COALESCE(Telefono + ' / ' + Celular, Telefono, Celular) AS Telefono " & _
                                "from dbo.PERSONAS_AUTORIZADAS_NP " & _
                                "where Empresa = @Empresa"
         Dim miAdaptador As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consulta, constantes._str_Conexion)
@@ -113,13 +113,14 @@ Public Class ReservaHoteles
             LstSolicitanteID.DataValueField = "Nombre"
             LstSolicitanteID.DataBind()
             ' Fills cargo, email and phone from the first row, which is the item selected after
-            ' binding. With no contacts, Rows(0) throws and control passes to the Catch.
-            txtCargoID.Value = tabla.Rows(0)(1).ToString()
-            txtEmailID.Value = tabla.Rows(0)(2).ToString()
-            txtTelefonoID.Value = tabla.Rows(0)(3).ToString()
+            ' binding. With no contacts they are emptied and the notice is added.
+            Dim fila As DataRow = If(tabla.Rows.Count > 0, tabla.Rows(0), tabla.NewRow())
+            txtCargoID.Value = fila(1).ToString()
+            txtEmailID.Value = fila(2).ToString()
+            txtTelefonoID.Value = fila(3).ToString()
             If LstSolicitanteID.Items.Count = 0 Then LstSolicitanteID.Items.Insert(0, "No hay contactos registrados para esta corporativa !!!")
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            ClientScript.RegisterStartupScript(Me.GetType(), "aviso", "alert('Hubo un error en la consulta.');", True)
         End Try
     End Sub
 
@@ -150,11 +151,11 @@ Public Class ReservaHoteles
             LstHuespedID.DataMember = "dbo.NivelSecundario"
             LstHuespedID.DataValueField = "Huesped"
             LstHuespedID.DataBind()
-            ' With no guests, Rows(0) throws and control passes to the Catch.
-            txt_CedulaID.Value = tablaH.Rows(0)(1).ToString()
+            ' With no guests the ID box is emptied and the notice is added.
+            txt_CedulaID.Value = If(tablaH.Rows.Count > 0, tablaH.Rows(0)(1).ToString(), "")
             If LstHuespedID.Items.Count = 0 Then LstHuespedID.Items.Insert(0, "No hay empleados registrados para esta corporativa !!!")
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            ClientScript.RegisterStartupScript(Me.GetType(), "aviso", "alert('Hubo un error en la consulta.');", True)
         End Try
     End Sub
 
@@ -183,7 +184,7 @@ Public Class ReservaHoteles
             LstDestinoID.DataBind()
             If LstDestinoID.Items.Count = 0 Then LstDestinoID.Items.Insert(0, "No hay Ciudades registrados !!!")
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            ClientScript.RegisterStartupScript(Me.GetType(), "aviso", "alert('Hubo un error en la consulta.');", True)
         End Try
     End Sub
 
@@ -213,7 +214,7 @@ Public Class ReservaHoteles
             ' guest list.
             If (txt_CedulaID.Value = "") Then LstHuespedID.Items.Insert(0, "Este empleado no posee Identificación registrada !!!")
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            ClientScript.RegisterStartupScript(Me.GetType(), "aviso", "alert('Hubo un error en la consulta.');", True)
         End Try
     End Sub
 
@@ -235,7 +236,7 @@ Public Class ReservaHoteles
                 LstHotelID.Items.Insert(0, "No hay Hoteles registrados en este Lugar !!!")
             End If
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            ClientScript.RegisterStartupScript(Me.GetType(), "aviso", "alert('Hubo un error en la consulta.');", True)
         End Try
     End Sub
 
@@ -245,7 +246,7 @@ Public Class ReservaHoteles
         Dim strC As String = Nothing
         strC = Nothing
         empresaC = lstCorpID.SelectedValue.ToString()
-        strC = "select Cargo, Email, Telefono + ' / ' + Celular AS Telefono from dbo.PERSONAS_AUTORIZADAS_NP " &
+        strC = "select Cargo, Email, COALESCE(Telefono + ' / ' + Celular, Telefono, Celular) AS Telefono from dbo.PERSONAS_AUTORIZADAS_NP " &
                 "where Empresa = @Empresa and (Apellido + ' ' + Nombre = @Solicitante) "
         Dim miAdaptadorS As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strC, constantes._str_Conexion)
         miAdaptadorS.SelectCommand.Parameters.AddWithValue("@Empresa", empresaC)
@@ -259,20 +260,23 @@ Public Class ReservaHoteles
             txtCargoID.Value = tablaS.Rows(0)(0).ToString()
             txtEmailID.Value = tablaS.Rows(0)(1).ToString()
             txtTelefonoID.Value = tablaS.Rows(0)(2).ToString()
-            ' These notices are inserted into the guest list, LstHuespedID, not the requester
-            ' list.
+            ' A missing value shows its notice in its own box.
             If (txtCargoID.Value = "") Then
-                LstHuespedID.Items.Insert(0, "Este empleado no posee Cargo registrado !!!")
+                txtCargoID.Value = "Este empleado no posee Cargo registrado !!!"
             End If
             If (txtEmailID.Value = "") Then
-                LstHuespedID.Items.Insert(0, "Este empleado no posee Email registrado !!!")
+                txtEmailID.Value = "Este empleado no posee Email registrado !!!"
             End If
             If (txtTelefonoID.Value = "") Then
-                LstHuespedID.Items.Insert(0, "Este empleado no posee Telefono registrado !!!")
+                txtTelefonoID.Value = "Este empleado no posee Telefono registrado !!!"
             End If
 
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            ' No row for this requester, or a failed query: the boxes are emptied and the user told.
+            txtCargoID.Value = Nothing
+            txtEmailID.Value = Nothing
+            txtTelefonoID.Value = Nothing
+            ClientScript.RegisterStartupScript(Me.GetType(), "aviso", "alert('Hubo un error en la consulta.');", True)
         End Try
     End Sub
 
@@ -336,9 +340,8 @@ Public Class ReservaHoteles
 
         'Campos enviados para la solicitud de reserva
         NrSolicitud = txtCodigoID.Text
-        ' The implicit Date conversions here and for the check-in and check-out fields sit outside
-        ' the Try. An empty or unparsable value throws out of the click handler before anything is
-        ' saved.
+        ' The request date is the server's own. An empty or unparsable check-in or check-out stops
+        ' the save below with a notice.
         FechaSolicitud = txtFechaSolicitud.Text
         empresaCorp = lstCorpID.SelectedValue
         HtlAcargoDe = "Test"
@@ -354,8 +357,10 @@ Public Class ReservaHoteles
         Status = "status"
         Observacion = "test"
         Ciudad = "test"
-        FechaCheckIn = txt_FecindtsPxID.Value
-        FechaCheckOut = txt_FecoutdtsPxID.Value
+        If Not Date.TryParse(txt_FecindtsPxID.Value, FechaCheckIn) Or Not Date.TryParse(txt_FecoutdtsPxID.Value, FechaCheckOut) Then
+            ClientScript.RegisterStartupScript(Me.GetType(), "aviso", "alert('Debe llenar los campos de fecha.');", True)
+            Exit Sub
+        End If
         SolicitadoPor = "test"
         NroExpediente = "test"
 
@@ -425,7 +430,7 @@ Public Class ReservaHoteles
             ' tabla stays empty.
             miAdaptador.Fill(tabla)
         Catch ex As Exception
-            MsgBox("ERROR: " & ex.ToString)
+            ClientScript.RegisterStartupScript(Me.GetType(), "aviso", "alert('Hubo un problema al Registrar la solicitud');", True)
         End Try
 
 

@@ -24,14 +24,17 @@ Public Class Search_Cliente
 
         cnn.Open()
 
-        Dim rdr As System.Data.SqlClient.SqlDataReader = cmd.ExecuteReader()
+        ' Closing the connection in Finally also releases it when the query fails.
+        Try
+            Dim rdr As System.Data.SqlClient.SqlDataReader = cmd.ExecuteReader()
 
-        While rdr.Read()
-            ' Every name ends with a newline; no match gives an empty body.
-            builder.Append(rdr.Item("Nombre")).Append(System.Environment.NewLine)
-        End While
-
-        cnn.Close()
+            While rdr.Read()
+                ' Every name ends with a newline; no match gives an empty body.
+                builder.Append(rdr.Item("Nombre")).Append(System.Environment.NewLine)
+            End While
+        Finally
+            cnn.Close()
+        End Try
 
         context.Response.Write(builder.ToString())
     End Sub

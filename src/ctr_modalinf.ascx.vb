@@ -37,7 +37,7 @@ Public Class ctr_modalinf
             lst_NewHpdEmpresaID.DataValueField = "EMPRESA"
             lst_NewHpdEmpresaID.DataBind()
         Catch ex As Exception
-            lst_NewHpdEmpresaID.Text = "No hay Datos"
+            lst_NewHpdEmpresaID.Items.Insert(0, "No hay Datos")
         End Try
     End Sub
     ''' <summary>
@@ -121,8 +121,8 @@ Public Class ctr_modalinf
                 End If
             End If
         Catch ex As Exception
-            ' Errors from both the lookup and the registration end up here.
-            Notificaciones(3, "ERROR: " + ex.ToString)
+            ' Errors from both the lookup and the registration end up here; their text is not shown.
+            Notificaciones(3, "Hubo un error al registrar la información.")
         End Try
     End Sub
     ''' <summary>

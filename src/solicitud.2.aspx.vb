@@ -311,7 +311,7 @@ Partial Public Class solicitud
             lstCorpID.DataValueField = "EMPRESA"
             lstCorpID.DataBind()
         Catch ex As Exception
-            lstCorpID.SelectedValue = "No hay Datos"
+            lstCorpID.Items.Insert(0, "No hay Datos")
         End Try
     End Sub
 
@@ -334,8 +334,8 @@ Partial Public Class solicitud
         Dim tabledata As New DataTable()
         Try
             dataAdapter.Fill(tabledata)
-            ' If the query returns no row, Rows(0) throws and the empty Catch leaves every field
-            ' and the ByRef argument as they were.
+            ' If the query returns no row, Rows(0) throws; the Catch leaves every field and the
+            ' ByRef argument as they were and tells the user.
             Consecutivo = tabledata.Rows(0).Item(0).ToString
             Consecutivo = Consecutivo + 1
             If Accion = 1 Then
@@ -379,7 +379,7 @@ Partial Public Class solicitud
 
             End If
         Catch ex As Exception
-
+            ctrModalInfoID.CargarTextModal("Hubo un error en la consulta.")
         End Try
 
     End Sub
@@ -403,7 +403,8 @@ Partial Public Class solicitud
         Dim tabledata As New DataTable()
         Try
             dataAdapter.Fill(tabledata)
-            ' With no stored requests, Rows(0) throws and the label keeps its previous text.
+            ' With no stored requests, Rows(0) throws, the label keeps its previous text and the
+            ' modal tells the user.
             CodigoPlanilla = tabledata.Rows(0).Item(0).ToString
             SepString = Split(CodigoPlanilla, "-")
             Consecutivo = SepString(0)
@@ -412,7 +413,7 @@ Partial Public Class solicitud
             lbl_nroPlanillaID.Text = Consecutivo & "-" & YearA
 
         Catch ex As Exception
-
+            ctrModalInfoID.CargarTextModal("Hubo un error en la consulta.")
         End Try
     End Sub
 
@@ -425,9 +426,9 @@ Partial Public Class solicitud
         Dim Cmdsql As String = Nothing
         strCorpID = lstCorpID.SelectedValue.ToString
 
-        ' Under SQL Server's default null handling, a NULL surname, first name, phone or mobile
-        ' makes the whole combined Nombre or Telefono column NULL.
-        Cmdsql = "select Apellido + ' ' + Nombre AS Nombre, Cargo, Email, Telefono + ' / ' + Celular AS Telefono " & _
+        ' Under SQL Server's default null handling, a NULL surname or first name makes the whole
+        ' combined Nombre column NULL; Telefono is NULL only when both phone and mobile are.
+        Cmdsql = "select Apellido + ' ' + Nombre AS Nombre, Cargo, Email, COALESCE(Telefono + ' / ' + Celular, Telefono, Celular) AS Telefono " & _
                  " from dbo.PERSONAS_AUTORIZADAS_NP where Empresa = @Empresa"
 
         Dim dataAdapter As New SqlClient.SqlDataAdapter(Cmdsql, constantes._str_Conexion)
@@ -443,19 +444,18 @@ Partial Public Class solicitud
             LstSolicitanteID.DataBind()
 
             ' The position, email and phone boxes are filled from the first requester returned.
-            ' With no rows they keep whatever they held before.
-            If tabledata.Rows.Count > 0 Then
-                txtCargoID.Value = tabledata.Rows(0).Item(1).ToString
-                txtEmailID.Value = tabledata.Rows(0).Item(2).ToString
-                txtTelefonoID.Value = tabledata.Rows(0).Item(3).ToString
-            End If
+            ' With no rows they are emptied, so no other company's values stay.
+            Dim fila As DataRow = If(tabledata.Rows.Count > 0, tabledata.Rows(0), tabledata.NewRow())
+            txtCargoID.Value = fila.Item(1).ToString
+            txtEmailID.Value = fila.Item(2).ToString
+            txtTelefonoID.Value = fila.Item(3).ToString
             ' With no requesters, a notice is put in the list as item 0 so the list is not left
             ' empty.
             If LstSolicitanteID.Items.Count = 0 Then
                 LstSolicitanteID.Items.Insert(0, "No hay contactos registrados para esta corporativa !!!")
             End If
         Catch ex As Exception
-
+            ctrModalInfoID.CargarTextModal("Hubo un error en la consulta.")
         End Try
 
     End Sub

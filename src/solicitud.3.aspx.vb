@@ -6,7 +6,7 @@ Partial Public Class solicitud
     ''' <summary>
     ''' Id 1 to 10 looks up the ID number of the guest selected in that row. Id 11 reloads all ten
     ''' guest lists for the selected company. Any other id does nothing. Every failure is caught and
-    ''' its text is sent to ctrModalInfoID, so callers never see an exception from this method.
+    ''' reported through ctrModalInfoID, so callers never see an exception from this method.
     ''' </summary>
     Public Sub LlenarHuespedes(ByVal Id As Integer)
 
@@ -178,27 +178,27 @@ Partial Public Class solicitud
 
                     ' After DataBind each list shows its first item selected. Every ID box is
                     ' therefore preset with the first person's ID, which keeps the rows consistent
-                    ' with what is shown. If the company has no staff, the lists end up empty,
-                    ' Rows(0) throws, and the ID boxes keep their old values.
-                    txt_CedulaID_01.Value = dtHuesped.Rows(0).Item(1).ToString
-                    txt_CedulaID_02.Value = dtHuesped.Rows(0).Item(1).ToString
-                    txt_CedulaID_03.Value = dtHuesped.Rows(0).Item(1).ToString
-                    txt_CedulaID_04.Value = dtHuesped.Rows(0).Item(1).ToString
-                    txt_CedulaID_05.Value = dtHuesped.Rows(0).Item(1).ToString
-                    txt_CedulaID_06.Value = dtHuesped.Rows(0).Item(1).ToString
-                    txt_CedulaID_07.Value = dtHuesped.Rows(0).Item(1).ToString
-                    txt_CedulaID_08.Value = dtHuesped.Rows(0).Item(1).ToString
-                    txt_CedulaID_09.Value = dtHuesped.Rows(0).Item(1).ToString
-                    txt_CedulaID_10.Value = dtHuesped.Rows(0).Item(1).ToString
+                    ' with what is shown. If the company has no staff, the lists end up empty and
+                    ' the ID boxes are emptied too.
+                    Dim fila As DataRow = If(dtHuesped.Rows.Count > 0, dtHuesped.Rows(0), dtHuesped.NewRow())
+                    txt_CedulaID_01.Value = fila.Item(1).ToString
+                    txt_CedulaID_02.Value = fila.Item(1).ToString
+                    txt_CedulaID_03.Value = fila.Item(1).ToString
+                    txt_CedulaID_04.Value = fila.Item(1).ToString
+                    txt_CedulaID_05.Value = fila.Item(1).ToString
+                    txt_CedulaID_06.Value = fila.Item(1).ToString
+                    txt_CedulaID_07.Value = fila.Item(1).ToString
+                    txt_CedulaID_08.Value = fila.Item(1).ToString
+                    txt_CedulaID_09.Value = fila.Item(1).ToString
+                    txt_CedulaID_10.Value = fila.Item(1).ToString
 
                 ' Ids outside 1 to 11 fall through without touching any control.
                 Case Else
             End Select
 
         Catch ex As Exception
-            ' ex.ToString passes the exception type, message and stack trace, not just the
-            ' message.
-            ctrModalInfoID.CargarTextModal(ex.ToString)
+            ' The exception's text is not shown to the user.
+            ctrModalInfoID.CargarTextModal("Hubo un error en la consulta.")
         End Try
     End Sub
 
@@ -348,7 +348,7 @@ Partial Public Class solicitud
         Catch ex As Exception
             ' Catches failures from Fill and from binding. The destination list keeps whatever
             ' items it had before.
-            ctrModalInfoID.CargarTextModal(ex.ToString)
+            ctrModalInfoID.CargarTextModal("Hubo un error en la consulta.")
         End Try
 
     End Sub
@@ -488,7 +488,7 @@ Partial Public Class solicitud
         Catch ex As Exception
             ' Catches failures from Fill and from binding. The hotel list keeps whatever items it
             ' had before.
-            ctrModalInfoID.CargarTextModal(ex.ToString)
+            ctrModalInfoID.CargarTextModal("Hubo un error en la consulta.")
         End Try
 
     End Sub

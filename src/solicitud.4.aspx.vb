@@ -23,17 +23,11 @@ Partial Public Class solicitud
 
         Select Case HuespedId
             Case 1
-                ' In VB, comparing a String with = treats Nothing and "" as equal, so either test
-                ' covers both cases. Or evaluates all four comparisons every time.
-                If (txtFecindtsPxID_01.Text = Nothing) Or (txtFecindtsPxID_01.Text = "") Or (txtFecoutdtsPxID_01.Text = Nothing) Or (txtFecoutdtsPxID_01.Text = "") Then
+                ' An empty box, or text that is no date in the current culture's format, fails
+                ' TryParse and shows the message; otherwise TryParse fills Fecin and Fecout.
+                If Not Date.TryParse(txtFecindtsPxID_01.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_01.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    ' The text is converted to DateTime with the current culture's date format.
-                    ' Text that cannot be parsed throws InvalidCastException, and nothing in this
-                    ' method catches it.
-                    Fecin = txtFecindtsPxID_01.Text
-                    Fecout = txtFecoutdtsPxID_01.Text
-
                     ' Equal dates pass, because only a check-in strictly later than check-out is
                     ' rejected. For example, 10/05 in and 10/05 out is accepted, while 11/05 in
                     ' and 10/05 out is rejected.
@@ -49,12 +43,9 @@ Partial Public Class solicitud
                     End If
                 End If
             Case 2
-                If (txtFecindtsPxID_02.Text = Nothing) Or (txtFecindtsPxID_02.Text = "") Or (txtFecoutdtsPxID_02.Text = Nothing) Or (txtFecoutdtsPxID_02.Text = "") Then
+                If Not Date.TryParse(txtFecindtsPxID_02.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_02.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    Fecin = txtFecindtsPxID_02.Text
-                    Fecout = txtFecoutdtsPxID_02.Text
-
                     flag = Fecin > Fecout
 
                     If flag = True Then
@@ -64,12 +55,9 @@ Partial Public Class solicitud
                     End If
                 End If
             Case 3
-                If (txtFecindtsPxID_03.Text = Nothing) Or (txtFecindtsPxID_03.Text = "") Or (txtFecoutdtsPxID_03.Text = Nothing) Or (txtFecoutdtsPxID_03.Text = "") Then
+                If Not Date.TryParse(txtFecindtsPxID_03.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_03.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    Fecin = txtFecindtsPxID_03.Text
-                    Fecout = txtFecoutdtsPxID_03.Text
-
                     flag = Fecin > Fecout
 
                     If flag = True Then
@@ -79,12 +67,9 @@ Partial Public Class solicitud
                     End If
                 End If
             Case 4
-                If (txtFecindtsPxID_04.Text = Nothing) Or (txtFecindtsPxID_04.Text = "") Or (txtFecoutdtsPxID_04.Text = Nothing) Or (txtFecoutdtsPxID_04.Text = "") Then
+                If Not Date.TryParse(txtFecindtsPxID_04.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_04.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    Fecin = txtFecindtsPxID_04.Text
-                    Fecout = txtFecoutdtsPxID_04.Text
-
                     flag = Fecin > Fecout
 
                     If flag = True Then
@@ -94,12 +79,9 @@ Partial Public Class solicitud
                     End If
                 End If
             Case 5
-                If (txtFecindtsPxID_05.Text = Nothing) Or (txtFecindtsPxID_05.Text = "") Or (txtFecoutdtsPxID_05.Text = Nothing) Or (txtFecoutdtsPxID_05.Text = "") Then
+                If Not Date.TryParse(txtFecindtsPxID_05.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_05.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    Fecin = txtFecindtsPxID_05.Text
-                    Fecout = txtFecoutdtsPxID_05.Text
-
                     flag = Fecin > Fecout
 
                     If flag = True Then
@@ -109,12 +91,9 @@ Partial Public Class solicitud
                     End If
                 End If
             Case 6
-                If (txtFecindtsPxID_06.Text = Nothing) Or (txtFecindtsPxID_06.Text = "") Or (txtFecoutdtsPxID_06.Text = Nothing) Or (txtFecoutdtsPxID_06.Text = "") Then
+                If Not Date.TryParse(txtFecindtsPxID_06.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_06.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    Fecin = txtFecindtsPxID_06.Text
-                    Fecout = txtFecoutdtsPxID_06.Text
-
                     flag = Fecin > Fecout
 
                     If flag = True Then
@@ -124,12 +103,9 @@ Partial Public Class solicitud
                     End If
                 End If
             Case 7
-                If (txtFecindtsPxID_07.Text = Nothing) Or (txtFecindtsPxID_07.Text = "") Or (txtFecoutdtsPxID_07.Text = Nothing) Or (txtFecoutdtsPxID_07.Text = "") Then
+                If Not Date.TryParse(txtFecindtsPxID_07.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_07.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    Fecin = txtFecindtsPxID_07.Text
-                    Fecout = txtFecoutdtsPxID_07.Text
-
                     flag = Fecin > Fecout
 
                     If flag = True Then
@@ -139,12 +115,9 @@ Partial Public Class solicitud
                     End If
                 End If
             Case 8
-                If (txtFecindtsPxID_08.Text = Nothing) Or (txtFecindtsPxID_08.Text = "") Or (txtFecoutdtsPxID_08.Text = Nothing) Or (txtFecoutdtsPxID_08.Text = "") Then
+                If Not Date.TryParse(txtFecindtsPxID_08.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_08.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    Fecin = txtFecindtsPxID_08.Text
-                    Fecout = txtFecoutdtsPxID_08.Text
-
                     flag = Fecin > Fecout
 
                     If flag = True Then
@@ -154,12 +127,9 @@ Partial Public Class solicitud
                     End If
                 End If
             Case 9
-                If (txtFecindtsPxID_09.Text = Nothing) Or (txtFecindtsPxID_09.Text = "") Or (txtFecoutdtsPxID_09.Text = Nothing) Or (txtFecoutdtsPxID_09.Text = "") Then
+                If Not Date.TryParse(txtFecindtsPxID_09.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_09.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    Fecin = txtFecindtsPxID_09.Text
-                    Fecout = txtFecoutdtsPxID_09.Text
-
                     flag = Fecin > Fecout
 
                     If flag = True Then
@@ -169,12 +139,9 @@ Partial Public Class solicitud
                     End If
                 End If
             Case 10
-                If (txtFecindtsPxID_10.Text = Nothing) Or (txtFecindtsPxID_10.Text = "") Or (txtFecoutdtsPxID_10.Text = Nothing) Or (txtFecoutdtsPxID_10.Text = "") Then
+                If Not Date.TryParse(txtFecindtsPxID_10.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_10.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    Fecin = txtFecindtsPxID_10.Text
-                    Fecout = txtFecoutdtsPxID_10.Text
-
                     flag = Fecin > Fecout
 
                     If flag = True Then
@@ -211,8 +178,7 @@ Partial Public Class solicitud
         ' The Cedula is bound as a parameter rather than concatenated into the query text.
         dataAdapterHot.SelectCommand.Parameters.AddWithValue("@Cedula", Cedula)
         DataHot = New DataTable
-        ' If the query fails, neither panel's visibility is changed, so both keep whatever they
-        ' had before the call.
+        ' If the query fails, access is refused as for a user with no row.
         Try
             dataAdapterHot.Fill(DataHot)
             ' Any number of matching rows above zero grants access. Duplicates for the same Cedula
@@ -225,7 +191,8 @@ Partial Public Class solicitud
                 pnl_PageContentID.Visible = False
             End If
         Catch ex As Exception
-
+            pnl_InfoAccseoSlctdID.Visible = True
+            pnl_PageContentID.Visible = False
         End Try
     End Sub
 

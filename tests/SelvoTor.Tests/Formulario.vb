@@ -61,6 +61,20 @@ Public Class Formulario
         Assert.Equal({"Mendoza Pedro"}, b.Opciones("LstHuespedID_10"))
         Assert.Equal("V-9876543", b.Valor("txt_CedulaID_05"))
         Assert.False(b.Habilitado("LstHuespedID_01"))
+        ' A company with no contacts and no staff: the boxes are emptied, and no error shows.
+        Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Empresa = 'Otra' WHERE Empresa = 'Inversiones Caribe S.A.'")
+        Sitio.Sql("UPDATE NivelSecundario SET Empresa = 'Otra' WHERE Empresa = 'Inversiones Caribe S.A.'")
+        Try
+            b.Enviar("lstCorpID", ("lstCorpID", "Andina Petroleo C.A."))
+            b.Enviar("lstCorpID", ("lstCorpID", "Inversiones Caribe S.A."))
+            Assert.Equal({"No hay contactos registrados para esta corporativa !!!"}, b.Opciones("LstSolicitanteID"))
+            Assert.Equal("", b.Valor("txtCargoID"))
+            Assert.Equal("", b.Valor("txt_CedulaID_01"))
+            Assert.Null(b.Texto(Modal))
+        Finally
+            Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Empresa = 'Inversiones Caribe S.A.' WHERE Empresa = 'Otra'")
+            Sitio.Sql("UPDATE NivelSecundario SET Empresa = 'Inversiones Caribe S.A.' WHERE Empresa = 'Otra'")
+        End Try
     End Sub
 
     <Fact>
@@ -69,7 +83,22 @@ Public Class Formulario
         b.Enviar("LstSolicitanteID", ("LstSolicitanteID", "Ramirez Jose"))
         Assert.Equal("Asistente", b.Valor("txtCargoID"))
         Assert.Equal("jramirez@andinapetroleo.example", b.Valor("txtEmailID"))
-        Assert.Equal("Este empleado no posee Telefono registrado !!!", b.Valor("txtTelefonoID"))
+        ' Only a mobile is stored: it is shown alone.
+        Assert.Equal("0412-5550202", b.Valor("txtTelefonoID"))
+        Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Celular = NULL WHERE Nombre = 'Jose'")
+        Try
+            b.Enviar("LstSolicitanteID", ("LstSolicitanteID", "Gonzalez Maria"))
+            b.Enviar("LstSolicitanteID", ("LstSolicitanteID", "Ramirez Jose"))
+            Assert.Equal("Este empleado no posee Telefono registrado !!!", b.Valor("txtTelefonoID"))
+            ' A requester no longer stored under that name: the boxes are emptied and the modal says so.
+            Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Nombre = 'Josefa' WHERE Nombre = 'Jose'")
+            b.Enviar("LstSolicitanteID", ("LstSolicitanteID", "Gonzalez Maria"))
+            b.Enviar("LstSolicitanteID", ("LstSolicitanteID", "Ramirez Jose"))
+            Assert.Equal("Hubo un error en la consulta.", b.Texto(Modal))
+            Assert.Equal("", b.Valor("txtCargoID"))
+        Finally
+            Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Nombre = 'Jose', Celular = '0412-5550202' WHERE Apellido = 'Ramirez'")
+        End Try
     End Sub
 
     <Fact>
@@ -153,6 +182,9 @@ Public Class Formulario
         b.Enviar("chkSolicidtudID_01", ("chkSolicidtudID_01", "on"))
         b.Enviar("txtFecoutdtsPxID_01", ("txtFecoutdtsPxID_01", "20/12/2026"))
         Assert.Equal("Debe llenar los campos de fecha.", b.Texto(Modal))
+        ' A date that does not exist gets the same message.
+        b.Enviar("txtFecoutdtsPxID_01", ("txtFecindtsPxID_01", "31/02/2026"), ("txtFecoutdtsPxID_01", "23/12/2026"))
+        Assert.Equal("Debe llenar los campos de fecha.", b.Texto(Modal))
         b.Enviar("txtFecoutdtsPxID_01", ("txtFecindtsPxID_01", "22/12/2026"), ("txtFecoutdtsPxID_01", "21/12/2026"))
         Assert.Equal("La fecha de Entrada no puede ser mayor a la fecha de salida.", b.Texto(Modal))
         Assert.Equal("", b.Valor("txtFecoutdtsPxID_01"))
@@ -231,6 +263,13 @@ Public Class Formulario
             b.Abrir("Solicitud.aspx")
             Assert.Equal(c.Item2 & Yy, b.Texto("lbl_nroPlanillaID"))
         Next
-        Sitio.Sql("UPDATE Ult_Asist_Tras SET Ultimo = 41")
+        ' With no counter row the modal tells the user.
+        Sitio.Sql("DELETE FROM Ult_Asist_Tras")
+        Try
+            b.Abrir("Solicitud.aspx")
+            Assert.Equal("Hubo un error en la consulta.", b.Texto(Modal))
+        Finally
+            Sitio.Sql("INSERT INTO Ult_Asist_Tras VALUES ('Solicitud', 41)")
+        End Try
     End Sub
 End Class

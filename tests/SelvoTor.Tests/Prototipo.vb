@@ -27,6 +27,13 @@ Public Class Prototipo
         Assert.Equal("0212-5550101 / 0414-5550101", b.Valor("txtTelefonoID"))
         Assert.Equal({"Perez Ana", "Rojas Luis"}, b.Opciones("LstHuespedID"))
         Assert.Equal("V-12345678", b.Valor("txt_CedulaID"))
+        ' With no counter row the page still loads and tells the user.
+        Sitio.Sql("DELETE FROM Ult_Asist_Tras")
+        Try
+            Assert.Contains("alert('Hubo un error en la consulta.')", Abierto().Html)
+        Finally
+            Sitio.Sql("INSERT INTO Ult_Asist_Tras VALUES ('Solicitud', 41)")
+        End Try
     End Sub
 
     <Fact>
@@ -37,6 +44,20 @@ Public Class Prototipo
         Assert.Equal("Coordinadora", b.Valor("txtCargoID"))
         Assert.Contains("Mendoza Pedro", b.Opciones("LstHuespedID"))
         Assert.DoesNotContain("Perez Ana", b.Opciones("LstHuespedID"))
+        ' A company with no contacts and no staff: notices, and the boxes are emptied.
+        Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Empresa = 'Otra' WHERE Empresa = 'Inversiones Caribe S.A.'")
+        Sitio.Sql("UPDATE NivelSecundario SET Empresa = 'Otra' WHERE Empresa = 'Inversiones Caribe S.A.'")
+        Try
+            b.Enviar("lstCorpID", ("lstCorpID", "Andina Petroleo C.A."))
+            b.Enviar("lstCorpID", ("lstCorpID", "Inversiones Caribe S.A."))
+            Assert.Equal({"No hay contactos registrados para esta corporativa !!!"}, b.Opciones("LstSolicitanteID"))
+            Assert.Equal("", b.Valor("txtCargoID"))
+            Assert.Equal({"No hay empleados registrados para esta corporativa !!!"}, b.Opciones("LstHuespedID"))
+            Assert.Equal("", b.Valor("txt_CedulaID"))
+        Finally
+            Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Empresa = 'Inversiones Caribe S.A.' WHERE Empresa = 'Otra'")
+            Sitio.Sql("UPDATE NivelSecundario SET Empresa = 'Inversiones Caribe S.A.' WHERE Empresa = 'Otra'")
+        End Try
     End Sub
 
     <Fact>
@@ -45,7 +66,17 @@ Public Class Prototipo
         b.Enviar("LstSolicitanteID", ("LstSolicitanteID", "Ramirez Jose"))
         Assert.Equal("Asistente", b.Valor("txtCargoID"))
         Assert.Equal("jramirez@andinapetroleo.example", b.Valor("txtEmailID"))
-        Assert.Equal("", b.Valor("txtTelefonoID"))
+        Assert.Equal("0412-5550202", b.Valor("txtTelefonoID"))
+        ' No phone at all: the notice goes in the phone box, not in the guest list.
+        Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Celular = NULL WHERE Nombre = 'Jose'")
+        Try
+            b.Enviar("LstSolicitanteID", ("LstSolicitanteID", "Gonzalez Maria"))
+            b.Enviar("LstSolicitanteID", ("LstSolicitanteID", "Ramirez Jose"))
+            Assert.Equal("Este empleado no posee Telefono registrado !!!", b.Valor("txtTelefonoID"))
+            Assert.Equal({"Perez Ana", "Rojas Luis"}, b.Opciones("LstHuespedID"))
+        Finally
+            Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Celular = '0412-5550202' WHERE Nombre = 'Jose'")
+        End Try
     End Sub
 
     <Fact>
@@ -95,6 +126,10 @@ Public Class Prototipo
     Public Sub Job24_GuardarReserva()
         Sitio.Sql("UPDATE Ult_Asist_Tras SET Ultimo = 77")
         Dim b = Abierto()
+        ' Without dates nothing is stored and the page says so.
+        b.Enviar("btn_saveSolicitudID", ("btn_saveSolicitudID", "Guardar"))
+        Assert.Contains("alert('Debe llenar los campos de fecha.')", b.Html)
+        Assert.Empty(Sitio.Sql("SELECT * FROM Solicitud_Hoteles WHERE No_Solicitud = @p0", Date.Today.Year & "00078"))
         b.Enviar("btn_saveSolicitudID", ("btn_saveSolicitudID", "Guardar"), ("txt_FecindtsPxID", "19/12/2026"), ("txt_FecoutdtsPxID", "24/12/2026"), ("Chk_Cenas", "on"))
         Dim fila = Sitio.Sql("SELECT * FROM Solicitud_Hoteles WHERE No_Solicitud = @p0", Date.Today.Year & "00078").Single()
         Assert.Equal({"Andina Petroleo C.A.", "Gonzalez Maria", "19/12/2026", "24/12/2026", "False", "True"},
