@@ -62,19 +62,15 @@ Public Class Formulario
         Assert.Equal("V-9876543", b.Valor("txt_CedulaID_05"))
         Assert.False(b.Habilitado("LstHuespedID_01"))
         ' A company with no contacts and no staff: the boxes are emptied, and no error shows.
-        Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Empresa = 'Otra' WHERE Empresa = 'Inversiones Caribe S.A.'")
-        Sitio.Sql("UPDATE NivelSecundario SET Empresa = 'Otra' WHERE Empresa = 'Inversiones Caribe S.A.'")
-        Try
-            b.Enviar("lstCorpID", ("lstCorpID", "Andina Petroleo C.A."))
-            b.Enviar("lstCorpID", ("lstCorpID", "Inversiones Caribe S.A."))
-            Assert.Equal({"No hay contactos registrados para esta corporativa !!!"}, b.Opciones("LstSolicitanteID"))
-            Assert.Equal("", b.Valor("txtCargoID"))
-            Assert.Equal("", b.Valor("txt_CedulaID_01"))
-            Assert.Null(b.Texto(Modal))
-        Finally
-            Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Empresa = 'Inversiones Caribe S.A.' WHERE Empresa = 'Otra'")
-            Sitio.Sql("UPDATE NivelSecundario SET Empresa = 'Inversiones Caribe S.A.' WHERE Empresa = 'Otra'")
-        End Try
+        Sitio.SinContactosNiPersonal(
+            Sub()
+                b.Enviar("lstCorpID", ("lstCorpID", "Andina Petroleo C.A."))
+                b.Enviar("lstCorpID", ("lstCorpID", "Inversiones Caribe S.A."))
+                Assert.Equal({"No hay contactos registrados para esta corporativa !!!"}, b.Opciones("LstSolicitanteID"))
+                Assert.Equal("", b.Valor("txtCargoID"))
+                Assert.Equal("", b.Valor("txt_CedulaID_01"))
+                Assert.Null(b.Texto(Modal))
+            End Sub)
     End Sub
 
     <Fact>

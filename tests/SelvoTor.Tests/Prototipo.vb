@@ -45,19 +45,15 @@ Public Class Prototipo
         Assert.Contains("Mendoza Pedro", b.Opciones("LstHuespedID"))
         Assert.DoesNotContain("Perez Ana", b.Opciones("LstHuespedID"))
         ' A company with no contacts and no staff: notices, and the boxes are emptied.
-        Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Empresa = 'Otra' WHERE Empresa = 'Inversiones Caribe S.A.'")
-        Sitio.Sql("UPDATE NivelSecundario SET Empresa = 'Otra' WHERE Empresa = 'Inversiones Caribe S.A.'")
-        Try
-            b.Enviar("lstCorpID", ("lstCorpID", "Andina Petroleo C.A."))
-            b.Enviar("lstCorpID", ("lstCorpID", "Inversiones Caribe S.A."))
-            Assert.Equal({"No hay contactos registrados para esta corporativa !!!"}, b.Opciones("LstSolicitanteID"))
-            Assert.Equal("", b.Valor("txtCargoID"))
-            Assert.Equal({"No hay empleados registrados para esta corporativa !!!"}, b.Opciones("LstHuespedID"))
-            Assert.Equal("", b.Valor("txt_CedulaID"))
-        Finally
-            Sitio.Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Empresa = 'Inversiones Caribe S.A.' WHERE Empresa = 'Otra'")
-            Sitio.Sql("UPDATE NivelSecundario SET Empresa = 'Inversiones Caribe S.A.' WHERE Empresa = 'Otra'")
-        End Try
+        Sitio.SinContactosNiPersonal(
+            Sub()
+                b.Enviar("lstCorpID", ("lstCorpID", "Andina Petroleo C.A."))
+                b.Enviar("lstCorpID", ("lstCorpID", "Inversiones Caribe S.A."))
+                Assert.Equal({"No hay contactos registrados para esta corporativa !!!"}, b.Opciones("LstSolicitanteID"))
+                Assert.Equal("", b.Valor("txtCargoID"))
+                Assert.Equal({"No hay empleados registrados para esta corporativa !!!"}, b.Opciones("LstHuespedID"))
+                Assert.Equal("", b.Valor("txt_CedulaID"))
+            End Sub)
     End Sub
 
     <Fact>

@@ -78,6 +78,18 @@ Public Class Sitio
         Return filas
     End Function
 
+    ''' <summary>Runs the steps while Inversiones Caribe S.A. has no contacts and no staff, then gives them back.</summary>
+    Public Sub SinContactosNiPersonal(pasos As Action)
+        Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Empresa = 'Otra' WHERE Empresa = 'Inversiones Caribe S.A.'")
+        Sql("UPDATE NivelSecundario SET Empresa = 'Otra' WHERE Empresa = 'Inversiones Caribe S.A.'")
+        Try
+            pasos()
+        Finally
+            Sql("UPDATE PERSONAS_AUTORIZADAS_NP SET Empresa = 'Inversiones Caribe S.A.' WHERE Empresa = 'Otra'")
+            Sql("UPDATE NivelSecundario SET Empresa = 'Inversiones Caribe S.A.' WHERE Empresa = 'Otra'")
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Proceso.Kill(True)
         Proceso.WaitForExit()
