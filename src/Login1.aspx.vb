@@ -14,7 +14,6 @@ Public Class login1
 
         '++ Se prepara la acción a ejecitar
         Dim strQuery As String = Nothing
-        Dim intResultado_id As Integer = 0 '++ Resultado que nos devuelve el query
         '++ Se prepara la sección de acceso a la BD y configuración de las tablas a llenar.
         '++ Se realiza la consulta en la BD
         strQuery = "SELECT * FROM Maestro_Seguridad.dbo.Maestro_Usuarios WHERE int_cedula = @cedula AND str_clave = @clave AND bit_status = 1"

@@ -124,9 +124,6 @@ Public Class Request
         'Creamos nuestro objeto Com mand
         Dim sqlCmd As New SqlCommand("SP_SolicitudHoteles_InsertarHuespedes")
 
-        Dim intIDHuesped As Object = Nothing
-        Dim intIDUsuario As Object = Nothing
-
         'Un try-catch para manejar los errores que se puedan producir
         Try
             ' As in RegistrarSolicitud, parameters bind by name, so each string must match the
@@ -233,9 +230,6 @@ Public Class Request
         Dim intResult As Integer = 0
         'Creamos nuestro objeto Com mand
         Dim sqlCmd As New SqlCommand("SP_SolicitudHoteles_InsertarNuevoHuesped")
-
-        Dim intIDHuesped As Object = Nothing
-        Dim intIDUsuario As Object = Nothing
 
         'Un try-catch para manejar los errores que se puedan producir
         Try

@@ -19,7 +19,6 @@ Public Class ReservaHoteles
     End Sub
 
     Public Sub CargaVariables()
-        Dim fecha As Date = Date.Today
         txtFechaSolicitud.Text = Date.Today
         'Llenar ListBox con las Empresas Corporativas en el DropdownList LstCorpID
         Llenar_ListCorporativa()
@@ -62,7 +61,6 @@ Public Class ReservaHoteles
         consultaC = "select Ultimo from TurboSabre.dbo.Ult_Asist_Tras where Tipo = 'Solicitud'"
         Dim miAdaptadorC As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consultaC, constantes._str_Conexion)
         Dim tablaC As DataTable = New DataTable
-        Dim ListaUsuariosC As Collection = Nothing
         Try
             miAdaptadorC.Fill(tablaC)
             ' Integer from the text of the first cell. An empty table or a non-numeric value
@@ -92,7 +90,6 @@ Public Class ReservaHoteles
     Public Sub LlenarSolicitante()
         Dim consulta As String = Nothing
         Dim empresaC As String = Nothing
-        consulta = Nothing
         empresaC = lstCorpID.SelectedValue.ToString()
         ' The "Apellido Nombre" text is the list value and is matched again by
         ' LstSolicitanteID_SelectedIndexChanged, so both expressions must change together. If
@@ -130,11 +127,8 @@ Public Class ReservaHoteles
     End Sub
 
     Public Sub LlenarHuespedes()
-        Dim consultaH As String = Nothing
         Dim empresaH As String = Nothing
         Dim strH As String = Nothing
-        consultaH = Nothing
-        strH = Nothing
         empresaH = lstCorpID.SelectedValue.ToString()
         ' "Apellido Nombres" must stay identical to the expression in
         ' LstHuespedID_SelectedIndexChanged, which looks the guest up by this text.
@@ -161,11 +155,7 @@ Public Class ReservaHoteles
 
     'Llenado de los Destinos segun el tipo de viaje
     Private Sub RbtTipoViajeID_SelectedIndexChanged(sender As Object, e As EventArgs) Handles RbtTipoViajeID.SelectedIndexChanged
-        Dim consulta As String = Nothing
-        Dim estadoT As String = Nothing
         Dim strT As String = Nothing
-        consulta = Nothing
-        strT = Nothing
         ' Value "1" lists cities where pais is 'venezuela'. Any other value, including no
         ' selection, lists every other city.
         If RbtTipoViajeID.SelectedValue = "1" Then
@@ -189,11 +179,8 @@ Public Class ReservaHoteles
     End Sub
 
     Private Sub LstHuespedID_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LstHuespedID.SelectedIndexChanged
-        Dim consultaH As String = Nothing
         Dim empresaH As String = Nothing
         Dim strH As String = Nothing
-        consultaH = Nothing
-        strH = Nothing
         empresaH = lstCorpID.SelectedValue.ToString()
         strH = "select Identificacion from dbo.NivelSecundario " & _
                 "where (Empresa = @Empresa) " & _
@@ -244,7 +231,6 @@ Public Class ReservaHoteles
 
         Dim empresaC As String = Nothing
         Dim strC As String = Nothing
-        strC = Nothing
         empresaC = lstCorpID.SelectedValue.ToString()
         strC = "select Cargo, Email, COALESCE(Telefono + ' / ' + Celular, Telefono, Celular) AS Telefono from dbo.PERSONAS_AUTORIZADAS_NP " &
                 "where Empresa = @Empresa and (Apellido + ' ' + Nombre = @Solicitante) "

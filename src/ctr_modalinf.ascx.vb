@@ -75,7 +75,6 @@ Public Class ctr_modalinf
                 pnl_modalfadeID.Visible = True
                 pnl_modalID.Visible = True
                 pnl_modalHuespedID.Visible = True
-                pnl_modalfadeID.Visible = True
                 pnl_modal_indfoID.Visible = False
         End Select
     End Sub

@@ -321,7 +321,6 @@ Partial Public Class solicitud
     ''' </summary>
     Public Sub CodigoConsecutivo(ByVal Accion As Integer, Optional ByVal CodConsecutivo As String = Nothing, Optional ByRef Cod_RefConsecutivo As String = Nothing)
         Dim Cmdsql As String = Nothing
-        Dim tmpData As Collection = Nothing
         Dim Consecutivo As Integer = 0
         Dim YearA As Integer = Year(Date.Today)
         Dim dia As Date = Date.Today
@@ -342,7 +341,7 @@ Partial Public Class solicitud
                 ' When the caller's code equals the stored last number, the reference is bumped by
                 ' one. Otherwise the caller's code becomes the reference.
                 If CodConsecutivo = tabledata.Rows(0).Item(0).ToString Then
-                    Cod_RefConsecutivo = (Cod_RefConsecutivo) + 1
+                    Cod_RefConsecutivo = Cod_RefConsecutivo + 1
                 Else
                     Cod_RefConsecutivo = CodConsecutivo
                 End If
@@ -394,7 +393,6 @@ Partial Public Class solicitud
         Dim YearA As String
         Dim SepString() As String = Nothing
         Dim CodigoPlanilla As Object = Nothing
-        YearA = Nothing
         YearA = Today.Year.ToString
         YearA = Right(YearA, 2)
         Cmdsql = "select top(1) No_Solicitud from dbo.Solicitud_Hoteles order by No_Solicitud desc"

@@ -11,9 +11,7 @@ Partial Public Class solicitud
     Public Sub LlenarHuespedes(ByVal Id As Integer)
 
         Dim strig_Query1 As String = Nothing
-        Dim strig_Query As String = Nothing
         Dim strig_CorpID As String = Nothing
-        Dim String_Error As String
 
         Try
             Select Case Id
@@ -209,7 +207,6 @@ Partial Public Class solicitud
     ''' </summary>
     Public Sub LlenarDestino(ByVal id As Integer, ByVal strOpcion As String)
 
-        Dim strig_Query1 As String = Nothing
         Dim strig_Query As String = Nothing
 
         If strOpcion = "1" Then

@@ -11,15 +11,9 @@ Partial Public Class solicitud
     ''' </summary>
     Public Sub ValidarFechas(ByVal HuespedId As Integer)
 
-        ' Assigning Nothing to a DateTime gives DateTime.MinValue, so both dates start at that
-        ' value until the parsed text replaces them.
+        ' Both dates start at DateTime.MinValue until TryParse fills them.
         Dim Fecin As New DateTime
-        Fecin = Nothing
-
         Dim Fecout As New DateTime
-        Fecout = Nothing
-
-        Dim flag As Boolean
 
         Select Case HuespedId
             Case 1
@@ -31,8 +25,7 @@ Partial Public Class solicitud
                     ' Equal dates pass, because only a check-in strictly later than check-out is
                     ' rejected. For example, 10/05 in and 10/05 out is accepted, while 11/05 in
                     ' and 10/05 out is rejected.
-                    flag = Fecin > Fecout
-                    If flag = True Then
+                    If Fecin > Fecout Then
                         ' Only the check-out box is cleared, so the check-in date stays and the
                         ' user re-enters just the exit date.
                         txtFecoutdtsPxID_01.Text = Nothing
@@ -46,9 +39,7 @@ Partial Public Class solicitud
                 If Not Date.TryParse(txtFecindtsPxID_02.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_02.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    flag = Fecin > Fecout
-
-                    If flag = True Then
+                    If Fecin > Fecout Then
                         txtFecoutdtsPxID_02.Text = Nothing
                         ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
                         ctrModalInfoID.Visible = True
@@ -58,9 +49,7 @@ Partial Public Class solicitud
                 If Not Date.TryParse(txtFecindtsPxID_03.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_03.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    flag = Fecin > Fecout
-
-                    If flag = True Then
+                    If Fecin > Fecout Then
                         txtFecoutdtsPxID_03.Text = Nothing
                         ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
                         ctrModalInfoID.Visible = True
@@ -70,9 +59,7 @@ Partial Public Class solicitud
                 If Not Date.TryParse(txtFecindtsPxID_04.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_04.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    flag = Fecin > Fecout
-
-                    If flag = True Then
+                    If Fecin > Fecout Then
                         txtFecoutdtsPxID_04.Text = Nothing
                         ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
                         ctrModalInfoID.Visible = True
@@ -82,9 +69,7 @@ Partial Public Class solicitud
                 If Not Date.TryParse(txtFecindtsPxID_05.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_05.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    flag = Fecin > Fecout
-
-                    If flag = True Then
+                    If Fecin > Fecout Then
                         txtFecoutdtsPxID_05.Text = Nothing
                         ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
                         ctrModalInfoID.Visible = True
@@ -94,9 +79,7 @@ Partial Public Class solicitud
                 If Not Date.TryParse(txtFecindtsPxID_06.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_06.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    flag = Fecin > Fecout
-
-                    If flag = True Then
+                    If Fecin > Fecout Then
                         txtFecoutdtsPxID_06.Text = Nothing
                         ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
                         ctrModalInfoID.Visible = True
@@ -106,9 +89,7 @@ Partial Public Class solicitud
                 If Not Date.TryParse(txtFecindtsPxID_07.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_07.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    flag = Fecin > Fecout
-
-                    If flag = True Then
+                    If Fecin > Fecout Then
                         txtFecoutdtsPxID_07.Text = Nothing
                         ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
                         ctrModalInfoID.Visible = True
@@ -118,9 +99,7 @@ Partial Public Class solicitud
                 If Not Date.TryParse(txtFecindtsPxID_08.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_08.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    flag = Fecin > Fecout
-
-                    If flag = True Then
+                    If Fecin > Fecout Then
                         txtFecoutdtsPxID_08.Text = Nothing
                         ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
                         ctrModalInfoID.Visible = True
@@ -130,9 +109,7 @@ Partial Public Class solicitud
                 If Not Date.TryParse(txtFecindtsPxID_09.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_09.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    flag = Fecin > Fecout
-
-                    If flag = True Then
+                    If Fecin > Fecout Then
                         txtFecoutdtsPxID_09.Text = Nothing
                         ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
                         ctrModalInfoID.Visible = True
@@ -142,9 +119,7 @@ Partial Public Class solicitud
                 If Not Date.TryParse(txtFecindtsPxID_10.Text, Fecin) Or Not Date.TryParse(txtFecoutdtsPxID_10.Text, Fecout) Then
                     ctrModalInfoID.CargarTextModal("Debe llenar los campos de fecha.")
                 Else
-                    flag = Fecin > Fecout
-
-                    If flag = True Then
+                    If Fecin > Fecout Then
                         txtFecoutdtsPxID_10.Text = Nothing
                         ctrModalInfoID.CargarTextModal("La fecha de Entrada no puede ser mayor a la fecha de salida.")
                         ctrModalInfoID.Visible = True

@@ -45,7 +45,6 @@ Partial Public Class solicitud
     ''' then locks all rows.
     ''' </summary>
     Sub CargaVariables()
-        Dim int_FechaHoy As Date = Date.Today
         ' Assigning a Date to Text converts it with the server's current culture short date
         ' format. Date.Today has no time part, so only the date shows. The date is the server's,
         ' not the browser's.
