@@ -29,11 +29,11 @@ Public Class login1
                 Session.Add("User_CI", txt_cedulaID.Value.ToString)
                 Response.Redirect("Solicitud.aspx")
             Else
-                ctrNotificacionID.Notificaciones(3, "El usuario no está registrado.")
+                ctrNotificacionID.Notificaciones(constantes.Notificacion.not_error, "El usuario no está registrado.")
             End If
 
         Catch ex As Exception
-            ctrNotificacionID.Notificaciones(3, "Excepción en el sistema. Contacte al departamento de sistemas/Desarrollos.")
+            ctrNotificacionID.Notificaciones(constantes.Notificacion.not_error, "Excepción en el sistema. Contacte al departamento de sistemas/Desarrollos.")
             Exit Sub
         End Try
 
@@ -43,12 +43,12 @@ Public Class login1
         If txt_nvaClaveID.Text = txt_rpt_nvaClaveID.Text Then
             Try
                 If objRequest.RegistrarUsers(txt_cedulaID.Value, txt_nvaClaveID.Text, Now.ToString("yyyy-MM-dd HH:mm:ss"), True) = constantes.Registro.OK Then
-                    ctrNotificacionID.Notificaciones(1, "Usuario registrado correctamente.")
+                    ctrNotificacionID.Notificaciones(constantes.Notificacion.exito, "Usuario registrado correctamente.")
                 Else
-                    ctrNotificacionID.Notificaciones(3, "No se pudo registrar el usuario: la cédula ya está registrada.")
+                    ctrNotificacionID.Notificaciones(constantes.Notificacion.not_error, "No se pudo registrar el usuario: la cédula ya está registrada.")
                 End If
             Catch ex As Exception
-                ctrNotificacionID.Notificaciones(3, "Excepción en el sistema. Contacte al departamento de sistemas/Desarrollos.")
+                ctrNotificacionID.Notificaciones(constantes.Notificacion.not_error, "Excepción en el sistema. Contacte al departamento de sistemas/Desarrollos.")
             End Try
         End If
     End Sub

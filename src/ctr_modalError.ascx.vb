@@ -16,7 +16,7 @@ Public Class ctr_ModalError
         '++ Tipos de notificaciones
         '++ [1 = ok / 2 = info / 3 = error]
         Select Case tipo_notificacion
-            Case 1 '1 = ok
+            Case constantes.Notificacion.exito
                 dv_notificacion_okID.Visible = True
                 dv_notificacion_infoID.Visible = False
                 dv_Notificaion_ErrorID.Visible = False
@@ -24,13 +24,13 @@ Public Class ctr_ModalError
                 txt_notf_okID.InnerText = strmensaje
 
 
-            Case 2 '2 = info
+            Case constantes.Notificacion.info
                 dv_notificacion_infoID.Visible = True
                 dv_notificacion_okID.Visible = False
                 dv_Notificaion_ErrorID.Visible = False
                 txt_notf_infID.InnerText = strmensaje
 
-            Case 3 '3 = error
+            Case constantes.Notificacion.not_error
                 dv_Notificaion_ErrorID.Visible = True
                 dv_notificacion_infoID.Visible = False
                 dv_notificacion_okID.Visible = False

@@ -67,10 +67,10 @@ Public Class ctr_modalinf
     Public Sub CargarModal(ByVal intTipoModal As Integer, Optional strMensaje As String = Nothing)
         Select Case intTipoModal
             'vista de texto se va a usar para alerta de el procesamiento de la tarea
-            Case 1
+            Case constantes.Tipo_Modal.info
                 CargarTextModal(strMensaje)
                 'vista de nuevo huesped
-            Case 2
+            Case constantes.Tipo_Modal.add_huesped
                 Llenar_ListCorporativa()
                 pnl_modalfadeID.Visible = True
                 pnl_modalID.Visible = True
@@ -110,18 +110,18 @@ Public Class ctr_modalinf
             myAdapterDestino.Fill(x)
             ' Any existing row with this identity number blocks the registration.
             If (x.Rows.Count > 0) Then
-                Notificaciones(3, "La cédula o número de identificación ya esta registrada.")
+                Notificaciones(constantes.Notificacion.not_error, "La cédula o número de identificación ya esta registrada.")
             Else
                 'ejecuto el metodo de registro de huesped'
                 If (objRequest.RegistrarNuevoHuesped(strempresa, NombreHuesped, ApellidoHuesped, CedulaHuesped, TipoCedulaID, TelHuesped, TipoTelHuesped, EmailHuesped, ValTrato, strDireccion)) Then
-                    Notificaciones(1)
+                    Notificaciones(constantes.Notificacion.exito)
                 Else
-                    Notificaciones(3, "Hubo un error al registrar la información.")
+                    Notificaciones(constantes.Notificacion.not_error, "Hubo un error al registrar la información.")
                 End If
             End If
         Catch ex As Exception
             ' Errors from both the lookup and the registration end up here; their text is not shown.
-            Notificaciones(3, "Hubo un error al registrar la información.")
+            Notificaciones(constantes.Notificacion.not_error, "Hubo un error al registrar la información.")
         End Try
     End Sub
     ''' <summary>
@@ -130,11 +130,11 @@ Public Class ctr_modalinf
     ''' </summary>
     Sub Notificaciones(ByVal tipo_notificacion As Integer, Optional strmensaje_error As String = Nothing)
         Select Case tipo_notificacion
-            Case 1
+            Case constantes.Notificacion.exito
                 dv_notificacion_okID.Visible = True
                 dv_Notificaion_ErrorID.Visible = False
                 txtNotf_okID.InnerText = "Registro guardado correctamente. Puede agregar otro registro o finalizar el proceso."
-            Case 3
+            Case constantes.Notificacion.not_error
                 dv_Notificaion_ErrorID.Visible = True
                 dv_notificacion_okID.Visible = False
                 txtNotf_errorID.InnerText = strmensaje_error

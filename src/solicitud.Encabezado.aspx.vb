@@ -44,7 +44,7 @@ Partial Public Class solicitud
                     ValidaAnt = -1
                 Else
                     ValidaAnt = 1
-                    BloqCamposTabla(2)
+                    BloqCamposTabla(Constantes.Huespedes.Huesped_02)
                 End If
             Case 3
                 If LstHuespedID_02.SelectedValue = Nothing Then
@@ -73,7 +73,7 @@ Partial Public Class solicitud
                     ValidaAnt = -1
                 Else
                     ValidaAnt = 1
-                    BloqCamposTabla(3)
+                    BloqCamposTabla(Constantes.Huespedes.Huesped_03)
                 End If
             Case 4
                 If LstHuespedID_03.SelectedValue = Nothing Then
@@ -102,7 +102,7 @@ Partial Public Class solicitud
                     ValidaAnt = -1
                 Else
                     ValidaAnt = 1
-                    BloqCamposTabla(4)
+                    BloqCamposTabla(Constantes.Huespedes.Huesped_04)
                 End If
             Case 5
                 If LstHuespedID_04.SelectedValue = Nothing Then
@@ -131,7 +131,7 @@ Partial Public Class solicitud
                     ValidaAnt = -1
                 Else
                     ValidaAnt = 1
-                    BloqCamposTabla(5)
+                    BloqCamposTabla(Constantes.Huespedes.Huesped_05)
                 End If
             Case 6
                 If LstHuespedID_05.SelectedValue = Nothing Then
@@ -160,7 +160,7 @@ Partial Public Class solicitud
                     ValidaAnt = -1
                 Else
                     ValidaAnt = 1
-                    BloqCamposTabla(6)
+                    BloqCamposTabla(Constantes.Huespedes.Huesped_06)
                 End If
             Case 7
                 If LstHuespedID_06.SelectedValue = Nothing Then
@@ -189,7 +189,7 @@ Partial Public Class solicitud
                     ValidaAnt = -1
                 Else
                     ValidaAnt = 1
-                    BloqCamposTabla(7)
+                    BloqCamposTabla(Constantes.Huespedes.Huesped_07)
                 End If
             Case 8
                 If LstHuespedID_07.SelectedValue = Nothing Then
@@ -218,7 +218,7 @@ Partial Public Class solicitud
                     ValidaAnt = -1
                 Else
                     ValidaAnt = 1
-                    BloqCamposTabla(8)
+                    BloqCamposTabla(Constantes.Huespedes.Huesped_08)
                 End If
             Case 9
                 If LstHuespedID_08.SelectedValue = Nothing Then
@@ -247,7 +247,7 @@ Partial Public Class solicitud
                     ValidaAnt = -1
                 Else
                     ValidaAnt = 1
-                    BloqCamposTabla(9)
+                    BloqCamposTabla(Constantes.Huespedes.Huesped_09)
                 End If
             Case 10
                 If LstHuespedID_09.SelectedValue = Nothing Then
@@ -276,12 +276,12 @@ Partial Public Class solicitud
                     ValidaAnt = -1
                 Else
                     ValidaAnt = 1
-                    BloqCamposTabla(10)
+                    BloqCamposTabla(Constantes.Huespedes.Huesped_10)
                 End If
-            ' Any ID outside 2 to 10, including 1, calls BloqCamposTabla(11) and shows the generic
-            ' error. ValidaAnt stays 0, so the missing-data message is not added on top.
+            ' Any ID outside 2 to 10, including 1, calls BloqCamposTabla(Huesped_Todos) and shows
+            ' the generic error. ValidaAnt stays 0, so the missing-data message is not added on top.
             Case Else
-                BloqCamposTabla(11)
+                BloqCamposTabla(Constantes.Huespedes.Huesped_Todos)
                 ValidaAnt = 0
                 ctrModalInfoID.CargarTextModal("Hubo un error. Contacte al Departamento de Tecnologia.")
         End Select

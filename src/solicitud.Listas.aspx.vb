@@ -113,7 +113,7 @@ Partial Public Class solicitud
                     sdaCedula_10.Fill(dtCedula_10)
                     txt_CedulaID_10.Value = dtCedula_10.Rows(0).Item(0).ToString
 
-                Case 11
+                Case Constantes.Huespedes.Huesped_Todos
                     strig_CorpID = lstCorpID.SelectedValue.ToString
                     ' The Huesped column gives each list its value and text. Cedula (column 1) is
                     ' read only to preset the ID boxes below.

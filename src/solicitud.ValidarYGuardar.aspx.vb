@@ -599,51 +599,51 @@ Partial Public Class solicitud
     ''' first argument is the row number, 1 to 9 here.
     ''' </summary>
     Private Sub RbtTipoViajeID_01_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_01.SelectedIndexChanged
-        LlenarDestino(1, RbtTipoViajeID_01.SelectedValue.ToString)
+        LlenarDestino(Constantes.Huespedes.Huesped_01, RbtTipoViajeID_01.SelectedValue.ToString)
         ' The destination list is refilled first, because the hotels are loaded from its
         ' SelectedValue. Reversing the two calls would load hotels for the previously selected
         ' destination.
-        LlenarHoteles(1, LstDestinoID_01.SelectedValue)
+        LlenarHoteles(Constantes.Huespedes.Huesped_01, LstDestinoID_01.SelectedValue)
     End Sub
 
     Private Sub RbtTipoViajeID_02_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_02.SelectedIndexChanged
-        LlenarDestino(2, RbtTipoViajeID_02.SelectedValue.ToString)
-        LlenarHoteles(2, LstDestinoID_02.SelectedValue)
+        LlenarDestino(Constantes.Huespedes.Huesped_02, RbtTipoViajeID_02.SelectedValue.ToString)
+        LlenarHoteles(Constantes.Huespedes.Huesped_02, LstDestinoID_02.SelectedValue)
     End Sub
 
     Private Sub RbtTipoViajeID_03_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_03.SelectedIndexChanged
-        LlenarDestino(3, RbtTipoViajeID_03.SelectedValue.ToString)
-        LlenarHoteles(3, LstDestinoID_03.SelectedValue)
+        LlenarDestino(Constantes.Huespedes.Huesped_03, RbtTipoViajeID_03.SelectedValue.ToString)
+        LlenarHoteles(Constantes.Huespedes.Huesped_03, LstDestinoID_03.SelectedValue)
     End Sub
 
     Private Sub RbtTipoViajeID_04_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_04.SelectedIndexChanged
-        LlenarDestino(4, RbtTipoViajeID_04.SelectedValue.ToString)
-        LlenarHoteles(4, LstDestinoID_04.SelectedValue)
+        LlenarDestino(Constantes.Huespedes.Huesped_04, RbtTipoViajeID_04.SelectedValue.ToString)
+        LlenarHoteles(Constantes.Huespedes.Huesped_04, LstDestinoID_04.SelectedValue)
     End Sub
 
     Private Sub RbtTipoViajeID_05_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_05.SelectedIndexChanged
-        LlenarDestino(5, RbtTipoViajeID_05.SelectedValue.ToString)
-        LlenarHoteles(5, LstDestinoID_05.SelectedValue)
+        LlenarDestino(Constantes.Huespedes.Huesped_05, RbtTipoViajeID_05.SelectedValue.ToString)
+        LlenarHoteles(Constantes.Huespedes.Huesped_05, LstDestinoID_05.SelectedValue)
     End Sub
 
     Private Sub RbtTipoViajeID_06_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_06.SelectedIndexChanged
-        LlenarDestino(6, RbtTipoViajeID_06.SelectedValue.ToString)
-        LlenarHoteles(6, LstDestinoID_06.SelectedValue)
+        LlenarDestino(Constantes.Huespedes.Huesped_06, RbtTipoViajeID_06.SelectedValue.ToString)
+        LlenarHoteles(Constantes.Huespedes.Huesped_06, LstDestinoID_06.SelectedValue)
     End Sub
 
     Private Sub RbtTipoViajeID_07_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_07.SelectedIndexChanged
-        LlenarDestino(7, RbtTipoViajeID_07.SelectedValue.ToString)
-        LlenarHoteles(7, LstDestinoID_07.SelectedValue)
+        LlenarDestino(Constantes.Huespedes.Huesped_07, RbtTipoViajeID_07.SelectedValue.ToString)
+        LlenarHoteles(Constantes.Huespedes.Huesped_07, LstDestinoID_07.SelectedValue)
     End Sub
 
     Private Sub RbtTipoViajeID_08_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_08.SelectedIndexChanged
-        LlenarDestino(8, RbtTipoViajeID_08.SelectedValue.ToString)
-        LlenarHoteles(8, LstDestinoID_08.SelectedValue)
+        LlenarDestino(Constantes.Huespedes.Huesped_08, RbtTipoViajeID_08.SelectedValue.ToString)
+        LlenarHoteles(Constantes.Huespedes.Huesped_08, LstDestinoID_08.SelectedValue)
     End Sub
 
     Private Sub RbtTipoViajeID_09_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RbtTipoViajeID_09.SelectedIndexChanged
-        LlenarDestino(9, RbtTipoViajeID_09.SelectedValue.ToString)
-        LlenarHoteles(9, LstDestinoID_09.SelectedValue)
+        LlenarDestino(Constantes.Huespedes.Huesped_09, RbtTipoViajeID_09.SelectedValue.ToString)
+        LlenarHoteles(Constantes.Huespedes.Huesped_09, LstDestinoID_09.SelectedValue)
     End Sub
 #End Region
 

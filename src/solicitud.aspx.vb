@@ -25,8 +25,8 @@ Partial Public Class solicitud
         ' compare equal to True, so a session that expired or never signed in goes to the login
         ' page.
         If Session("Login") = True Then
-            ' Calling CargaVariables again here would run BloqCamposTabla(11) and lock every row
-            ' the user had unlocked.
+            ' Calling CargaVariables again here would run BloqCamposTabla(Huesped_Todos) and lock
+            ' every row the user had unlocked.
             If IsPostBack = True Then
 
             Else
@@ -53,11 +53,11 @@ Partial Public Class solicitud
         Llenar_ListCorporativa()
         CodigoConsecutivo(2, int_RefConsecutivo, Nothing)
         LlenarSolicitante()
-        LlenarHuespedes(11)
+        LlenarHuespedes(Constantes.Huespedes.Huesped_Todos)
         ' Locks every row last, after the lists are filled. Disabling does not clear list items or
         ' selections, so a row unlocked later shows the loaded lists. The checkboxes are not reset
         ' here.
-        BloqCamposTabla(11)
+        BloqCamposTabla(Constantes.Huespedes.Huesped_Todos)
     End Sub
 
     ''' <summary>
@@ -66,8 +66,9 @@ Partial Public Class solicitud
     ''' matches no Case and changes nothing.
     ''' </summary>
     Sub BloqCamposTabla(ID As Integer)
-        ' Each row's field list appears three times: under unlock, under lock and under Case 11. A
-        ' field added to a row has to go into all three, or it will be left in the wrong state.
+        ' Each row's field list appears three times: under unlock, under lock and under
+        ' Huesped_Todos. A field added to a row has to go into all three, or it will be left in
+        ' the wrong state.
         Select Case ID
             Case 1
                 ' Example: with row 1 ticked, BloqCamposTabla(1) unlocks row 1. After it is
@@ -300,7 +301,7 @@ Partial Public Class solicitud
             ' Initial state for the whole table, used on first load. It changes only the locked
             ' state. A ticked checkbox stays ticked while its row is locked, so calling 11 after a
             ' user ticks a row leaves the box and the row out of step.
-            Case 11
+            Case Constantes.Huespedes.Huesped_Todos
                 'First
                 txtCodigoID_01.Enabled = False
                 ' Same nine fields and the same order as in the row cases above, so the three
