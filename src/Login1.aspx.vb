@@ -20,11 +20,11 @@ Public Class login1
         Dim dataAdapter As New SqlDataAdapter(strQuery, constantes._str_Conexion)
         dataAdapter.SelectCommand.Parameters.AddWithValue("@cedula", txt_cedulaID.Value)
         dataAdapter.SelectCommand.Parameters.AddWithValue("@clave", txt_claveID.Value)
-        Dim ds As DataTable = New DataTable
+        Dim dtUsuario As DataTable = New DataTable
         Try
-            dataAdapter.Fill(ds)
+            dataAdapter.Fill(dtUsuario)
             'Se verifica si el usuario existe
-            If ds.Rows.Count > 0 Then
+            If dtUsuario.Rows.Count > 0 Then
                 Session.Add("Login", True)
                 Session.Add("User_CI", txt_cedulaID.Value.ToString)
                 Response.Redirect("Solicitud.aspx")

@@ -39,11 +39,11 @@ Public Class ReservaHoteles
 
         ' Fill opens and closes the connection built from this string, so no connection is held
         ' between requests.
-        Dim miAdaptadorUsuario As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consulta, constantes._str_Conexion)
-        Dim tablaUsuarios As DataTable = New DataTable
+        Dim miAdaptadorEmpresas As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(consulta, constantes._str_Conexion)
+        Dim tablaEmpresas As DataTable = New DataTable
         Try
-            miAdaptadorUsuario.Fill(tablaUsuarios)
-            lstCorpID.DataSource = tablaUsuarios
+            miAdaptadorEmpresas.Fill(tablaEmpresas)
+            lstCorpID.DataSource = tablaEmpresas
             lstCorpID.DataMember = "dbo.NIVEL_PRIMARIO"
             lstCorpID.DataTextField = "EMPRESA"
             lstCorpID.DataValueField = "EMPRESA"
@@ -266,11 +266,11 @@ Public Class ReservaHoteles
         End Try
     End Sub
 
-    Private Sub ImgCalendar_Click(sender As Object, e As ImageClickEventArgs) Handles ImgCalendarCheckIn.Click
+    Private Sub ImgCalendarCheckIn_Click(sender As Object, e As ImageClickEventArgs) Handles ImgCalendarCheckIn.Click
         CalendarChekIn.Visible = True
     End Sub
 
-    Private Sub Calendar1_SelectionChanged(sender As Object, e As EventArgs) Handles CalendarChekIn.SelectionChanged
+    Private Sub CalendarChekIn_SelectionChanged(sender As Object, e As EventArgs) Handles CalendarChekIn.SelectionChanged
         ' Short date in the server's current culture. ValidarCamposRequeridos converts it back
         ' with the same culture, so both must run under one culture.
         txt_FecindtsPxID.Value = CalendarChekIn.SelectedDate.ToShortDateString()
@@ -318,7 +318,7 @@ Public Class ReservaHoteles
         Dim LLamadaNacional As Boolean = False
         Dim Lavanderia As Boolean = False
         Dim Almuerzos As Boolean = False
-        Dim Canas As Boolean = False
+        Dim Cenas As Boolean = False
         Dim BebidasAlc As Boolean = False
         Dim MiniBar As Boolean = False
         Dim Traslados As Boolean = False
@@ -356,7 +356,7 @@ Public Class ReservaHoteles
         LLamadaNacional = Chk_LlamadasNac.Checked
         Lavanderia = Chk_Lavanderia.Checked
         Almuerzos = Chk_Almuerzos.Checked
-        Canas = Chk_Cenas.Checked
+        Cenas = Chk_Cenas.Checked
         BebidasAlc = Chk_BebAlcohol.Checked
         MiniBar = Chk_Minibar.Checked
         Traslados = Chk_Traslados.Checked
@@ -403,7 +403,7 @@ Public Class ReservaHoteles
             .AddWithValue("@LlamadasNacionales", CStr(LLamadaNacional))
             .AddWithValue("@Lavanderia", CStr(Lavanderia))
             .AddWithValue("@Almuerzos", CStr(Almuerzos))
-            .AddWithValue("@Cenas", CStr(Canas))
+            .AddWithValue("@Cenas", CStr(Cenas))
             .AddWithValue("@BebidasAlcoholicas", CStr(BebidasAlc))
             .AddWithValue("@Minibar", CStr(MiniBar))
             .AddWithValue("@Traslados", CStr(Traslados))

@@ -8,7 +8,7 @@ Public Class Search_Cliente
                          Implements System.Web.IHttpHandler.ProcessRequest
         Dim cmd As System.Data.SqlClient.SqlCommand
         Dim cnn As System.Data.SqlClient.SqlConnection
-        Dim agenciaText As String = context.Request.QueryString("q")
+        Dim nombreText As String = context.Request.QueryString("q")
 
         cnn = New System.Data.SqlClient.SqlConnection()
         cnn.ConnectionString = constantes._str_Conexion
@@ -17,7 +17,7 @@ Public Class Search_Cliente
         ' Prefix match on first name only; '%' is appended in SQL, yet a typed % or _ still works
         ' as a LIKE wildcard.
         cmd.CommandText = "select Apellido + ' ' + Nombre AS Nombre from dbo.PERSONAS_AUTORIZADAS_NP  where Nombre like @SearchText + '%'"
-        cmd.Parameters.AddWithValue("@SearchText", agenciaText)
+        cmd.Parameters.AddWithValue("@SearchText", nombreText)
         cmd.Connection = cnn
 
         Dim builder As System.Text.StringBuilder = New System.Text.StringBuilder()

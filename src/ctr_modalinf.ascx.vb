@@ -27,11 +27,11 @@ Public Class ctr_modalinf
     Sub Llenar_ListCorporativa()
         Dim strSQLEmpresa As String = Nothing
         strSQLEmpresa = "select EMPRESA from dbo.NIVEL_PRIMARIO where STATUS = 'A' order by EMPRESA asc"
-        Dim myAdapterDestino As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strSQLEmpresa, constantes._str_Conexion)
-        Dim x = New DataTable()
+        Dim myAdapterEmpresa As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strSQLEmpresa, constantes._str_Conexion)
+        Dim dtEmpresas = New DataTable()
         Try
-            myAdapterDestino.Fill(x)
-            lst_NewHpdEmpresaID.DataSource = x
+            myAdapterEmpresa.Fill(dtEmpresas)
+            lst_NewHpdEmpresaID.DataSource = dtEmpresas
             lst_NewHpdEmpresaID.DataMember = "dbo.NIVEL_PRIMARIO"
             lst_NewHpdEmpresaID.DataTextField = "EMPRESA"
             lst_NewHpdEmpresaID.DataValueField = "EMPRESA"
@@ -101,15 +101,15 @@ Public Class ctr_modalinf
 
         Dim strSQLCedula As String = Nothing
         strSQLCedula = "select * from dbo.NivelSecundario where Identificacion = @Identificacion"
-        Dim myAdapterDestino As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strSQLCedula, constantes._str_Conexion)
+        Dim myAdapterCedula As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(strSQLCedula, constantes._str_Conexion)
         ' A missing identity number is sent as an empty string, so it is looked up like any other
         ' value.
-        myAdapterDestino.SelectCommand.Parameters.AddWithValue("@Identificacion", If(CedulaHuesped, ""))
-        Dim x = New DataTable()
+        myAdapterCedula.SelectCommand.Parameters.AddWithValue("@Identificacion", If(CedulaHuesped, ""))
+        Dim dtCedula = New DataTable()
         Try
-            myAdapterDestino.Fill(x)
+            myAdapterCedula.Fill(dtCedula)
             ' Any existing row with this identity number blocks the registration.
-            If (x.Rows.Count > 0) Then
+            If (dtCedula.Rows.Count > 0) Then
                 Notificaciones(constantes.Notificacion.not_error, "La cédula o número de identificación ya esta registrada.")
             Else
                 'ejecuto el metodo de registro de huesped'

@@ -1,7 +1,7 @@
 Partial Public Class solicitud
     Inherits System.Web.UI.Page
 
-#Region "MES index"
+#Region "Validar filas y llenar encabezado"
     ''' <summary>
     ''' Checks that guest row ID-1 is fully filled before row ID can be used; ID is the row being
     ''' switched on, from 2 to 10. The first empty field found unchecks row ID's checkbox, and only

@@ -10,8 +10,8 @@ Partial Public Class solicitud
     ''' </summary>
     Public Sub LlenarHuespedes(ByVal Id As Integer)
 
-        Dim strig_Query1 As String = Nothing
-        Dim strig_CorpID As String = Nothing
+        Dim str_Query As String = Nothing
+        Dim str_CorpID As String = Nothing
 
         Try
             Select Case Id
@@ -20,8 +20,8 @@ Partial Public Class solicitud
                     ' the same expression used to build the list values in case 11, or no row will
                     ' match. For example, Apellido "Perez" and Nombres "Ana Maria" give "Perez Ana
                     ' Maria".
-                    strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_01 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
+                    str_Query = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
+                    Dim sdaCedula_01 As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
                     sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_01.SelectedValue)
                     Dim dtCedula_01 As DataTable = New DataTable()
@@ -33,26 +33,26 @@ Partial Public Class solicitud
                     txt_CedulaID_01.Value = dtCedula_01.Rows(0).Item(0).ToString
 
                 Case 2
-                    strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_01 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
-                    sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
-                    sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_02.SelectedValue)
-                    Dim dtCedula_01 As DataTable = New DataTable()
-                    sdaCedula_01.Fill(dtCedula_01)
-                    txt_CedulaID_02.Value = dtCedula_01.Rows(0).Item(0).ToString
+                    str_Query = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
+                    Dim sdaCedula_02 As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
+                    sdaCedula_02.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
+                    sdaCedula_02.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_02.SelectedValue)
+                    Dim dtCedula_02 As DataTable = New DataTable()
+                    sdaCedula_02.Fill(dtCedula_02)
+                    txt_CedulaID_02.Value = dtCedula_02.Rows(0).Item(0).ToString
 
                 Case 3
-                    strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_01 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
-                    sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
-                    sdaCedula_01.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_03.SelectedValue)
-                    Dim dtCedula_01 As DataTable = New DataTable()
-                    sdaCedula_01.Fill(dtCedula_01)
-                    txt_CedulaID_03.Value = dtCedula_01.Rows(0).Item(0).ToString
+                    str_Query = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
+                    Dim sdaCedula_03 As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
+                    sdaCedula_03.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
+                    sdaCedula_03.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_03.SelectedValue)
+                    Dim dtCedula_03 As DataTable = New DataTable()
+                    sdaCedula_03.Fill(dtCedula_03)
+                    txt_CedulaID_03.Value = dtCedula_03.Rows(0).Item(0).ToString
 
                 Case 4
-                    strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_04 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
+                    str_Query = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
+                    Dim sdaCedula_04 As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
                     sdaCedula_04.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_04.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_04.SelectedValue)
                     Dim dtCedula_04 As DataTable = New DataTable()
@@ -60,8 +60,8 @@ Partial Public Class solicitud
                     txt_CedulaID_04.Value = dtCedula_04.Rows(0).Item(0).ToString
 
                 Case 5
-                    strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_05 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
+                    str_Query = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
+                    Dim sdaCedula_05 As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
                     sdaCedula_05.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_05.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_05.SelectedValue)
                     Dim dtCedula_05 As DataTable = New DataTable()
@@ -69,8 +69,8 @@ Partial Public Class solicitud
                     txt_CedulaID_05.Value = dtCedula_05.Rows(0).Item(0).ToString
 
                 Case 6
-                    strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_06 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
+                    str_Query = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
+                    Dim sdaCedula_06 As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
                     sdaCedula_06.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_06.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_06.SelectedValue)
                     Dim dtCedula_06 As DataTable = New DataTable()
@@ -78,8 +78,8 @@ Partial Public Class solicitud
                     txt_CedulaID_06.Value = dtCedula_06.Rows(0).Item(0).ToString
 
                 Case 7
-                    strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_07 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
+                    str_Query = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
+                    Dim sdaCedula_07 As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
                     sdaCedula_07.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_07.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_07.SelectedValue)
                     Dim dtCedula_07 As DataTable = New DataTable()
@@ -87,8 +87,8 @@ Partial Public Class solicitud
                     txt_CedulaID_07.Value = dtCedula_07.Rows(0).Item(0).ToString
 
                 Case 8
-                    strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_08 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
+                    str_Query = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
+                    Dim sdaCedula_08 As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
                     sdaCedula_08.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_08.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_08.SelectedValue)
                     Dim dtCedula_08 As DataTable = New DataTable()
@@ -96,8 +96,8 @@ Partial Public Class solicitud
                     txt_CedulaID_08.Value = dtCedula_08.Rows(0).Item(0).ToString
 
                 Case 9
-                    strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_09 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
+                    str_Query = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
+                    Dim sdaCedula_09 As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
                     sdaCedula_09.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_09.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_09.SelectedValue)
                     Dim dtCedula_09 As DataTable = New DataTable()
@@ -105,8 +105,8 @@ Partial Public Class solicitud
                     txt_CedulaID_09.Value = dtCedula_09.Rows(0).Item(0).ToString
 
                 Case 10
-                    strig_CorpID = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
-                    Dim sdaCedula_10 As SqlDataAdapter = New SqlDataAdapter(strig_CorpID, constantes._str_Conexion)
+                    str_Query = "select Identificacion from dbo.NivelSecundario where (Empresa = @Empresa) and (Apellido + ' ' + Nombres = @Huesped) order by apellido, nombres"
+                    Dim sdaCedula_10 As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
                     sdaCedula_10.SelectCommand.Parameters.AddWithValue("@Empresa", lstCorpID.SelectedValue)
                     sdaCedula_10.SelectCommand.Parameters.AddWithValue("@Huesped", LstHuespedID_10.SelectedValue)
                     Dim dtCedula_10 As DataTable = New DataTable()
@@ -114,12 +114,12 @@ Partial Public Class solicitud
                     txt_CedulaID_10.Value = dtCedula_10.Rows(0).Item(0).ToString
 
                 Case Constantes.Huespedes.Huesped_Todos
-                    strig_CorpID = lstCorpID.SelectedValue.ToString
+                    str_CorpID = lstCorpID.SelectedValue.ToString
                     ' The Huesped column gives each list its value and text. Cedula (column 1) is
                     ' read only to preset the ID boxes below.
-                    strig_Query1 = "select Apellido + ' ' + Nombres AS Huesped, Identificacion as Cedula from dbo.NivelSecundario where Empresa = @Empresa order by Apellido,Nombres"
-                    Dim sdaHuesped As SqlDataAdapter = New SqlDataAdapter(strig_Query1, constantes._str_Conexion)
-                    sdaHuesped.SelectCommand.Parameters.AddWithValue("@Empresa", strig_CorpID)
+                    str_Query = "select Apellido + ' ' + Nombres AS Huesped, Identificacion as Cedula from dbo.NivelSecundario where Empresa = @Empresa order by Apellido,Nombres"
+                    Dim sdaHuesped As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
+                    sdaHuesped.SelectCommand.Parameters.AddWithValue("@Empresa", str_CorpID)
                     Dim dtHuesped As DataTable = New DataTable()
                     sdaHuesped.Fill(dtHuesped)
 
@@ -207,20 +207,20 @@ Partial Public Class solicitud
     ''' </summary>
     Public Sub LlenarDestino(ByVal id As Integer, ByVal strOpcion As String)
 
-        Dim strig_Query As String = Nothing
+        Dim str_Query As String = Nothing
 
         If strOpcion = "1" Then
-            strig_Query = "SELECT distinct ciudad as Destino FROM dbo.listado_hoteles where pais = 'venezuela' order by ciudad"
+            str_Query = "SELECT distinct ciudad as Destino FROM dbo.listado_hoteles where pais = 'venezuela' order by ciudad"
         Else
             ' Rows with a NULL pais appear in neither list, because NULL <> 'venezuela' is not
             ' true in SQL. A city spelled the same in two countries appears once, because of
             ' distinct.
-            strig_Query = "SELECT distinct ciudad as Destino FROM dbo.listado_hoteles where pais <> 'venezuela' order by ciudad"
+            str_Query = "SELECT distinct ciudad as Destino FROM dbo.listado_hoteles where pais <> 'venezuela' order by ciudad"
         End If
 
         ' The adapter is built outside the Try, so an error while building it reaches the caller
         ' instead of the modal. Only Fill and the binding are guarded.
-        Dim sdaDestino As SqlDataAdapter = New SqlDataAdapter(strig_Query, constantes._str_Conexion)
+        Dim sdaDestino As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
         Dim dtDestino As DataTable = New DataTable()
 
         Try
@@ -358,10 +358,10 @@ Partial Public Class solicitud
     ''' </summary>
     Public Sub LlenarHoteles(ByVal id As Integer, ByVal strDestino As String)
 
-        Dim strig_Query1 As String = Nothing
+        Dim str_Query As String = Nothing
 
-        strig_Query1 = "select Nombre from dbo.listado_hoteles where ciudad = @Ciudad"
-        Dim sdaHoteles As SqlDataAdapter = New SqlDataAdapter(strig_Query1, constantes._str_Conexion)
+        str_Query = "select Nombre from dbo.listado_hoteles where ciudad = @Ciudad"
+        Dim sdaHoteles As SqlDataAdapter = New SqlDataAdapter(str_Query, constantes._str_Conexion)
         ' AddWithValue with Nothing leaves the parameter without a value, and the command then
         ' fails for a missing parameter. Passing an empty string instead keeps the query valid. An
         ' empty string matches no named city, so the list ends up with the placeholder.

@@ -173,7 +173,7 @@ Partial Public Class solicitud
 
 #End Region
 
-#Region "Cod. Consecutivo"
+#Region "Guardar solicitud"
 
     ''' <summary>
     ''' Saves the request. It resolves the billing code for the selected company and the requesting
@@ -185,11 +185,11 @@ Partial Public Class solicitud
         Dim dataAdapter, dataAdapter2 As SqlDataAdapter
         ' Set when at least one guest row is ticked. While it stays False, the request is reported
         ' as not registered.
-        Dim fcs As Boolean = False
-        Dim Cod_select As String = Nothing
+        Dim HayHuespedes As Boolean = False
+        Dim ConsAsesor As String = Nothing
         Dim Cod_Cons As String = Nothing
         ' Counts the ticked guest rows, from 0 to 10.
-        Dim Resultado As Integer = 0
+        Dim CantHuespedes As Integer = 0
         Dim Data_select, Data_select2 As DataTable
 
         Dim Cod_Fact As String = Nothing
@@ -212,22 +212,22 @@ Partial Public Class solicitud
         End Try
 
         ' Holds the Control_Ficha_Hoteles ID when one exists, otherwise the user's Cedula.
-        Dim idhuesped As String = Nothing
-        ' consulta consecitivo
-        Cod_select = "select ID from dbo.Control_Ficha_Hoteles where Cedula = @Cedula"
-        dataAdapter2 = New SqlDataAdapter(Cod_select, constantes._str_Conexion)
+        Dim idAsesor As String = Nothing
+        ' consulta del asesor
+        ConsAsesor = "select ID from dbo.Control_Ficha_Hoteles where Cedula = @Cedula"
+        dataAdapter2 = New SqlDataAdapter(ConsAsesor, constantes._str_Conexion)
         ' Session("User_CI") is read outside the Try, so a missing session value throws to the
         ' caller instead of showing the modal.
         dataAdapter2.SelectCommand.Parameters.AddWithValue("@Cedula", Session("User_CI").ToString())
         Data_select2 = New DataTable
         Try
             dataAdapter2.Fill(Data_select2)
-            ' A user with no Control_Ficha_Hoteles row falls back to their own Cedula as the guest
-            ' identifier.
+            ' A user with no Control_Ficha_Hoteles row falls back to their own Cedula as the
+            ' advisor.
             If (Data_select2.Rows.Count = 0) Then
-                idhuesped = Session("User_CI").ToString()
+                idAsesor = Session("User_CI").ToString()
             Else
-                idhuesped = Data_select2.Rows(0).Item(0).ToString()
+                idAsesor = Data_select2.Rows(0).Item(0).ToString()
             End If
         Catch ex As Exception
             ctrModalInfoID.CargarTextModal("Hubo un error en la consulta.")
@@ -262,8 +262,8 @@ Partial Public Class solicitud
 
             CodigoConsecutivo(1, txtCodigoID_01.Text, Cod_Cons)
             objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_01.SelectedValue, tipo_x, txt_CedulaID_01.Value, LstDestinoID_01.SelectedValue, txtFecindtsPxID_01.Text, txtFecoutdtsPxID_01.Text, LstHotelID_01.SelectedValue, LstTipoHbtID_01.SelectedValue, RbtTipoViajeID_01.SelectedValue)
-            fcs = True
-            Resultado = Resultado + 1
+            HayHuespedes = True
+            CantHuespedes = CantHuespedes + 1
         End If
 
         If chkSolicidtudID_02.Checked = True Then
@@ -288,8 +288,8 @@ Partial Public Class solicitud
 
             CodigoConsecutivo(1, txtCodigoID_02.Text, Cod_Cons)
             objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_02.SelectedValue, tipo_x, txt_CedulaID_02.Value, LstDestinoID_02.SelectedValue, txtFecindtsPxID_02.Text, txtFecoutdtsPxID_02.Text, LstHotelID_02.SelectedValue, LstTipoHbtID_02.SelectedValue, RbtTipoViajeID_02.SelectedValue)
-            fcs = True
-            Resultado = Resultado + 1
+            HayHuespedes = True
+            CantHuespedes = CantHuespedes + 1
         End If
 
         If chkSolicidtudID_03.Checked = True Then
@@ -314,8 +314,8 @@ Partial Public Class solicitud
 
             CodigoConsecutivo(1, txtCodigoID_03.Text, Cod_Cons)
             objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_03.SelectedValue, tipo_x, txt_CedulaID_03.Value, LstDestinoID_03.SelectedValue, txtFecindtsPxID_03.Text, txtFecoutdtsPxID_03.Text, LstHotelID_03.SelectedValue, LstTipoHbtID_03.SelectedValue, RbtTipoViajeID_03.SelectedValue)
-            fcs = True
-            Resultado = Resultado + 1
+            HayHuespedes = True
+            CantHuespedes = CantHuespedes + 1
         End If
 
         If chkSolicidtudID_04.Checked = True Then
@@ -340,8 +340,8 @@ Partial Public Class solicitud
 
             CodigoConsecutivo(1, txtCodigoID_04.Text, Cod_Cons)
             objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_04.SelectedValue, tipo_x, txt_CedulaID_04.Value, LstDestinoID_04.SelectedValue, txtFecindtsPxID_04.Text, txtFecoutdtsPxID_04.Text, LstHotelID_04.SelectedValue, LstTipoHbtID_04.SelectedValue, RbtTipoViajeID_04.SelectedValue)
-            fcs = True
-            Resultado = Resultado + 1
+            HayHuespedes = True
+            CantHuespedes = CantHuespedes + 1
         End If
 
         If chkSolicidtudID_05.Checked = True Then
@@ -366,8 +366,8 @@ Partial Public Class solicitud
 
             CodigoConsecutivo(1, txtCodigoID_05.Text, Cod_Cons)
             objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_05.SelectedValue, tipo_x, txt_CedulaID_05.Value, LstDestinoID_05.SelectedValue, txtFecindtsPxID_05.Text, txtFecoutdtsPxID_05.Text, LstHotelID_05.SelectedValue, LstTipoHbtID_05.SelectedValue, RbtTipoViajeID_05.SelectedValue)
-            fcs = True
-            Resultado = Resultado + 1
+            HayHuespedes = True
+            CantHuespedes = CantHuespedes + 1
         End If
 
         If chkSolicidtudID_06.Checked = True Then
@@ -392,8 +392,8 @@ Partial Public Class solicitud
 
             CodigoConsecutivo(1, txtCodigoID_06.Text, Cod_Cons)
             objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_06.SelectedValue, tipo_x, txt_CedulaID_06.Value, LstDestinoID_06.SelectedValue, txtFecindtsPxID_06.Text, txtFecoutdtsPxID_06.Text, LstHotelID_06.SelectedValue, LstTipoHbtID_06.SelectedValue, RbtTipoViajeID_06.SelectedValue)
-            fcs = True
-            Resultado = Resultado + 1
+            HayHuespedes = True
+            CantHuespedes = CantHuespedes + 1
         End If
 
         If chkSolicidtudID_07.Checked = True Then
@@ -418,8 +418,8 @@ Partial Public Class solicitud
 
             CodigoConsecutivo(1, txtCodigoID_07.Text, Cod_Cons)
             objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_07.SelectedValue, tipo_x, txt_CedulaID_07.Value, LstDestinoID_07.SelectedValue, txtFecindtsPxID_07.Text, txtFecoutdtsPxID_07.Text, LstHotelID_07.SelectedValue, LstTipoHbtID_07.SelectedValue, RbtTipoViajeID_07.SelectedValue)
-            fcs = True
-            Resultado = Resultado + 1
+            HayHuespedes = True
+            CantHuespedes = CantHuespedes + 1
         End If
 
         If chkSolicidtudID_08.Checked = True Then
@@ -444,8 +444,8 @@ Partial Public Class solicitud
 
             CodigoConsecutivo(1, txtCodigoID_08.Text, Cod_Cons)
             objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_08.SelectedValue, tipo_x, txt_CedulaID_08.Value, LstDestinoID_08.SelectedValue, txtFecindtsPxID_08.Text, txtFecoutdtsPxID_08.Text, LstHotelID_08.SelectedValue, LstTipoHbtID_08.SelectedValue, RbtTipoViajeID_08.SelectedValue)
-            fcs = True
-            Resultado = Resultado + 1
+            HayHuespedes = True
+            CantHuespedes = CantHuespedes + 1
         End If
 
         If chkSolicidtudID_09.Checked = True Then
@@ -470,8 +470,8 @@ Partial Public Class solicitud
 
             CodigoConsecutivo(1, txtCodigoID_09.Text, Cod_Cons)
             objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_09.SelectedValue, tipo_x, txt_CedulaID_09.Value, LstDestinoID_09.SelectedValue, txtFecindtsPxID_09.Text, txtFecoutdtsPxID_09.Text, LstHotelID_09.SelectedValue, LstTipoHbtID_09.SelectedValue, RbtTipoViajeID_09.SelectedValue)
-            fcs = True
-            Resultado = Resultado + 1
+            HayHuespedes = True
+            CantHuespedes = CantHuespedes + 1
         End If
 
         If chkSolicidtudID_10.Checked = True Then
@@ -496,13 +496,13 @@ Partial Public Class solicitud
 
             CodigoConsecutivo(1, txtCodigoID_10.Text, Cod_Cons)
             objRequest.RegistrarHuespedes(Cod_Cons, lbl_nroPlanillaID.Text, trato_x, LstHuespedID_10.SelectedValue, tipo_x, txt_CedulaID_10.Value, LstDestinoID_10.SelectedValue, txtFecindtsPxID_10.Text, txtFecoutdtsPxID_10.Text, LstHotelID_10.SelectedValue, LstTipoHbtID_10.SelectedValue, RbtTipoViajeID_10.SelectedValue)
-            fcs = True
-            Resultado = Resultado + 1
+            HayHuespedes = True
+            CantHuespedes = CantHuespedes + 1
         End If
 
         ' This branch is reached only when no guest checkbox was ticked. Lookup errors inside
-        ' ticked rows do not clear fcs.
-        If fcs = False Then
+        ' ticked rows do not clear HayHuespedes.
+        If HayHuespedes = False Then
             ctrModalInfoID.CargarTextModal("Hubo un problema al Registrar la solicitud")
         Else
 
@@ -566,7 +566,7 @@ Partial Public Class solicitud
 
             ' One message is loaded for the whole request, however many guest rows were ticked. It
             ' follows the stored request only, even if some of those rows had guest lookup errors.
-            If objRequest.RegistrarSolicitud(lbl_nroPlanillaID.Text, txtFechaSolicitud.Text, lstCorpID.SelectedValue, Cod_Fact, idhuesped, LstSolicitanteID.SelectedValue, txtEmailID.Value, txtCargoID.Value, txtTelefonoID.Value, txtObservacionesID.Value, LstDestinoID_01.SelectedValue, txtFecindtsPxID_01.Text, txtFecoutdtsPxID_01.Text, String.Empty, LlamadasLocV, LlamadasIntV, LlamadasNacV, LavanderiaV, AlmuerzosV, CenasV, BebAlcoholV, MinibarV, TrasladosV, CargosAdicV, Resultado, DesayunosV) Then
+            If objRequest.RegistrarSolicitud(lbl_nroPlanillaID.Text, txtFechaSolicitud.Text, lstCorpID.SelectedValue, Cod_Fact, idAsesor, LstSolicitanteID.SelectedValue, txtEmailID.Value, txtCargoID.Value, txtTelefonoID.Value, txtObservacionesID.Value, LstDestinoID_01.SelectedValue, txtFecindtsPxID_01.Text, txtFecoutdtsPxID_01.Text, String.Empty, LlamadasLocV, LlamadasIntV, LlamadasNacV, LavanderiaV, AlmuerzosV, CenasV, BebAlcoholV, MinibarV, TrasladosV, CargosAdicV, CantHuespedes, DesayunosV) Then
                 Actualizar_CodigoConsecutivo()
                 ctrModalInfoID.CargarTextModal("Registro guardado correctamente.")
             Else
