@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Web.UI.WebControls
 
 Public Class login1
     Inherits System.Web.UI.Page

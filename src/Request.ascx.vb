@@ -1,8 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Runtime.InteropServices
-Imports System.Web.UI.WebControls
-Imports System.Web.UI
-Imports System.Web
 
 ''' <summary>
 ''' Data-access functions for saving requests, guests, new guests and users. Each call opens its own

@@ -1,7 +1,3 @@
-Imports System.Web.UI
-Imports System.Web.UI.WebControls
-Imports System.Data
-
 ''' <summary>
 ''' Booking request form. Lists are filled from the database on first load and cascade: company,
 ''' then requester and guest, then trip type, then city, then hotel.

@@ -1,6 +1,3 @@
-Imports System.Web
-Imports System.Web.Services
-
 Public Class Search_Cliente
     Implements System.Web.IHttpHandler
 

@@ -1,7 +1,3 @@
-Imports System.Web.Configuration
-Imports System.Web.HttpContext
-Imports System.DateTime
-
 Partial Public Class solicitud
     Inherits System.Web.UI.Page
 

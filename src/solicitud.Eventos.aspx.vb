@@ -1,10 +1,4 @@
-Imports System.Data
-Imports System.Data.DataTable
 Imports System.Data.SqlClient
-Imports System.Web.UI.WebControls
-Imports System.Web.UI
-Imports System.Web
-Imports System.Web.UI.Page
 
 Partial Public Class solicitud
     Inherits System.Web.UI.Page

@@ -1,4 +1,3 @@
-Imports System.Web
 Imports System.Data.SqlClient
 Partial Public Class solicitud
     Inherits System.Web.UI.Page

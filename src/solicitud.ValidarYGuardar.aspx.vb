@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Data
 
 Partial Public Class solicitud
     Inherits System.Web.UI.Page
