@@ -28,7 +28,7 @@ Public Class Formulario
     End Sub
 
     <Fact>
-    Public Sub Job06_PrimeraCarga()
+    Public Sub PrimeraCarga()
         Sitio.Sql("UPDATE Ult_Asist_Tras SET Ultimo = 41")
         Dim b = Abierto()
         Assert.Equal(Date.Today.ToString("d", New System.Globalization.CultureInfo("es-VE")), b.Texto("txtFechaSolicitud"))
@@ -50,7 +50,7 @@ Public Class Formulario
     End Sub
 
     <Fact>
-    Public Sub Job08_CambiarEmpresa()
+    Public Sub CambiarEmpresa()
         Dim b = Abierto()
         b.Enviar("chkSolicidtudID_01", ("chkSolicidtudID_01", "on"))
         Assert.True(b.Habilitado("LstHuespedID_01"))
@@ -74,7 +74,7 @@ Public Class Formulario
     End Sub
 
     <Fact>
-    Public Sub Job09_CambiarSolicitante()
+    Public Sub CambiarSolicitante()
         Dim b = Abierto()
         b.Enviar("LstSolicitanteID", ("LstSolicitanteID", "Ramirez Jose"))
         Assert.Equal("Asistente", b.Valor("txtCargoID"))
@@ -98,7 +98,7 @@ Public Class Formulario
     End Sub
 
     <Fact>
-    Public Sub Job10_MarcarFilas()
+    Public Sub MarcarFilas()
         Dim b = Abierto()
         b.Enviar("chkSolicidtudID_01", ("chkSolicidtudID_01", "on"))
         Assert.True(b.Habilitado("LstHuespedID_01"))
@@ -127,7 +127,7 @@ Public Class Formulario
     End Sub
 
     <Fact>
-    Public Sub Job11_ElegirHuesped()
+    Public Sub ElegirHuesped()
         Dim b = Abierto()
         b.Enviar("chkSolicidtudID_01", ("chkSolicidtudID_01", "on"))
         b.Enviar("LstHuespedID_01", ("LstHuespedID_01", "Rojas Luis"))
@@ -135,7 +135,7 @@ Public Class Formulario
     End Sub
 
     <Fact>
-    Public Sub Job12_TipoDeViaje()
+    Public Sub TipoDeViaje()
         Dim b = Abierto()
         b.Enviar("chkSolicidtudID_01", ("chkSolicidtudID_01", "on"))
         b.Enviar("RbtTipoViajeID_01_0", ("RbtTipoViajeID_01", "1"))
@@ -157,7 +157,7 @@ Public Class Formulario
     End Sub
 
     <Fact>
-    Public Sub Job13_Destino()
+    Public Sub Destino()
         Dim b = Abierto()
         b.Enviar("chkSolicidtudID_01", ("chkSolicidtudID_01", "on"))
         b.Enviar("RbtTipoViajeID_01_0", ("RbtTipoViajeID_01", "1"))
@@ -173,7 +173,7 @@ Public Class Formulario
     End Sub
 
     <Fact>
-    Public Sub Job14_FechasDeLaFila1()
+    Public Sub FechasDeLaFila1()
         Dim b = Abierto()
         b.Enviar("chkSolicidtudID_01", ("chkSolicidtudID_01", "on"))
         b.Enviar("txtFecoutdtsPxID_01", ("txtFecoutdtsPxID_01", "20/12/2026"))
@@ -193,33 +193,38 @@ Public Class Formulario
     End Sub
 
     <Fact>
-    Public Sub Job15_NuevoHuesped()
+    Public Sub NuevoHuesped()
         Dim b = Abierto()
-        b.Enviar("", ("imgAddHuespedID.x", "4"), ("imgAddHuespedID.y", "4"))
-        Assert.Equal({"Andina Petroleo C.A.", "Inversiones Caribe S.A."}, b.Opciones("ctrModalInfoID_lst_NewHpdEmpresaID"))
-        Dim datos = {("ctrModalInfoID$txt_NewHpdNameID", "Elena"), ("ctrModalInfoID$txt_NewHpdApellID", "Bravo"), ("ctrModalInfoID$txt_NewHpdCiID", "V-22333444"), ("ctrModalInfoID$lst_NewHpdEmpresaID", "Inversiones Caribe S.A.")}
-        b.Enviar("ctrModalInfoID$btn_HuespGuardarID", datos)
-        Assert.StartsWith("Registro guardado correctamente.", b.Texto("ctrModalInfoID_txtNotf_okID"))
-        b.Enviar("ctrModalInfoID$btn_HuespGuardarID", datos)
-        Assert.Equal("La cédula o número de identificación ya esta registrada.", b.Texto("ctrModalInfoID_txtNotf_errorID"))
-        b.Enviar("ctrModalInfoID$btn_CerrarNewHuespedID")
-        Assert.DoesNotContain("ctrModalInfoID_pnl_modalID", b.Html)
-        b.Enviar("lnk_addHuespedID")
-        Assert.Equal("", b.Valor("ctrModalInfoID_txt_NewHpdNameID"))
-        Assert.Equal("", b.Valor("ctrModalInfoID_txt_NewHpdCiID"))
-        b.Enviar("lstCorpID", ("lstCorpID", "Inversiones Caribe S.A."))
-        Assert.Equal({"Bravo Elena", "Mendoza Pedro"}, b.Opciones("LstHuespedID_03"))
-        ' OK and both close buttons close a text message.
-        For Each boton In {"btn_OkID", "btn_cerrarID", "btn_imgCerrarID"}
-            b.Enviar("chkSolicidtudID_02", ("chkSolicidtudID_02", "on"))
-            Assert.Contains("ctrModalInfoID_pnl_modalID", b.Html)
-            b.Enviar("ctrModalInfoID$" & boton)
+        Try
+            b.Enviar("", ("imgAddHuespedID.x", "4"), ("imgAddHuespedID.y", "4"))
+            Assert.Equal({"Andina Petroleo C.A.", "Inversiones Caribe S.A."}, b.Opciones("ctrModalInfoID_lst_NewHpdEmpresaID"))
+            Dim datos = {("ctrModalInfoID$txt_NewHpdNameID", "Elena"), ("ctrModalInfoID$txt_NewHpdApellID", "Bravo"), ("ctrModalInfoID$txt_NewHpdCiID", "V-22333444"), ("ctrModalInfoID$lst_NewHpdEmpresaID", "Inversiones Caribe S.A.")}
+            b.Enviar("ctrModalInfoID$btn_HuespGuardarID", datos)
+            Assert.StartsWith("Registro guardado correctamente.", b.Texto("ctrModalInfoID_txtNotf_okID"))
+            b.Enviar("ctrModalInfoID$btn_HuespGuardarID", datos)
+            Assert.Equal("La cédula o número de identificación ya esta registrada.", b.Texto("ctrModalInfoID_txtNotf_errorID"))
+            b.Enviar("ctrModalInfoID$btn_CerrarNewHuespedID")
             Assert.DoesNotContain("ctrModalInfoID_pnl_modalID", b.Html)
-        Next
+            b.Enviar("lnk_addHuespedID")
+            Assert.Equal("", b.Valor("ctrModalInfoID_txt_NewHpdNameID"))
+            Assert.Equal("", b.Valor("ctrModalInfoID_txt_NewHpdCiID"))
+            b.Enviar("lstCorpID", ("lstCorpID", "Inversiones Caribe S.A."))
+            Assert.Equal({"Bravo Elena", "Mendoza Pedro"}, b.Opciones("LstHuespedID_03"))
+            ' OK and both close buttons close a text message.
+            For Each boton In {"btn_OkID", "btn_cerrarID", "btn_imgCerrarID"}
+                b.Enviar("chkSolicidtudID_02", ("chkSolicidtudID_02", "on"))
+                Assert.Contains("ctrModalInfoID_pnl_modalID", b.Html)
+                b.Enviar("ctrModalInfoID$" & boton)
+                Assert.DoesNotContain("ctrModalInfoID_pnl_modalID", b.Html)
+            Next
+        Finally
+            ' Other tests expect the company's original staff.
+            Sitio.Sql("DELETE FROM NivelSecundario WHERE Identificacion = 'V-22333444'")
+        End Try
     End Sub
 
     <Fact>
-    Public Sub Job16_GuardarSolicitud()
+    Public Sub GuardarSolicitud()
         Sitio.Sql("UPDATE Ult_Asist_Tras SET Ultimo = 41")
         Dim b = Abierto()
         LlenarFila1(b)

@@ -15,7 +15,7 @@ Public Class Prototipo
     End Function
 
     <Fact>
-    Public Sub Job17_PrimeraCarga()
+    Public Sub PrimeraCarga()
         Sitio.Sql("UPDATE Ult_Asist_Tras SET Ultimo = 41")
         Dim b = Abierto()
         Assert.Equal(Date.Today.ToString("d", New System.Globalization.CultureInfo("es-VE")), b.Texto("txtFechaSolicitud"))
@@ -37,7 +37,7 @@ Public Class Prototipo
     End Sub
 
     <Fact>
-    Public Sub Job18_CambiarEmpresa()
+    Public Sub CambiarEmpresa()
         Dim b = Abierto()
         b.Enviar("lstCorpID", ("lstCorpID", "Inversiones Caribe S.A."))
         Assert.Equal({"Lopez Mariana"}, b.Opciones("LstSolicitanteID"))
@@ -57,7 +57,7 @@ Public Class Prototipo
     End Sub
 
     <Fact>
-    Public Sub Job19_CambiarSolicitante()
+    Public Sub CambiarSolicitante()
         Dim b = Abierto()
         b.Enviar("LstSolicitanteID", ("LstSolicitanteID", "Ramirez Jose"))
         Assert.Equal("Asistente", b.Valor("txtCargoID"))
@@ -76,14 +76,14 @@ Public Class Prototipo
     End Sub
 
     <Fact>
-    Public Sub Job20_CambiarHuesped()
+    Public Sub CambiarHuesped()
         Dim b = Abierto()
         b.Enviar("LstHuespedID", ("LstHuespedID", "Rojas Luis"))
         Assert.Equal("V-14567890", b.Valor("txt_CedulaID"))
     End Sub
 
     <Fact>
-    Public Sub Job21_TipoDeViaje()
+    Public Sub TipoDeViaje()
         Dim b = Abierto()
         b.Enviar("RbtTipoViajeID_0", ("RbtTipoViajeID", "1"))
         Assert.Equal({"Caracas", "Maracaibo"}, b.Opciones("LstDestinoID"))
@@ -92,7 +92,7 @@ Public Class Prototipo
     End Sub
 
     <Fact>
-    Public Sub Job22_Destino()
+    Public Sub Destino()
         Dim b = Abierto()
         b.Enviar("RbtTipoViajeID_0", ("RbtTipoViajeID", "1"))
         b.Enviar("LstDestinoID", ("LstDestinoID", "Maracaibo"))
@@ -110,7 +110,7 @@ Public Class Prototipo
     End Function
 
     <Fact>
-    Public Sub Job23_Calendarios()
+    Public Sub Calendarios()
         Dim b = Abierto()
         Dim entrada = ElegirDia(b, "ImgCalendarCheckIn", "CalendarChekIn", 20)
         Assert.Equal(entrada, b.Valor("txt_FecindtsPxID"))
@@ -119,7 +119,7 @@ Public Class Prototipo
     End Sub
 
     <Fact>
-    Public Sub Job24_GuardarReserva()
+    Public Sub GuardarReserva()
         Sitio.Sql("UPDATE Ult_Asist_Tras SET Ultimo = 77")
         Dim b = Abierto()
         ' Without dates nothing is stored and the page says so.

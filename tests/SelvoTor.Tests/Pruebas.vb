@@ -8,7 +8,7 @@ Public Class Ingreso
     End Sub
 
     <Fact>
-    Public Sub Job01_IngresoConCedulaYClave()
+    Public Sub IngresoConCedulaYClave()
         Dim b As New Navegador(Sitio)
         b.Abrir("Login1.aspx")
         b.Enviar("btn_loginID", ("txt_cedulaID", "12345678"), ("txt_claveID", "otra"))
@@ -22,7 +22,7 @@ Public Class Ingreso
     End Sub
 
     <Fact>
-    Public Sub Job02_RepetirClaveDistintaMuestraAviso()
+    Public Sub RepetirClaveDistintaMuestraAviso()
         Dim b As New Navegador(Sitio)
         b.Abrir("Login1.aspx")
         Assert.Null(b.Texto("pnl_claveRptID"))
@@ -33,7 +33,7 @@ Public Class Ingreso
     End Sub
 
     <Fact>
-    Public Sub Job03_RegistroDeUsuario()
+    Public Sub RegistroDeUsuario()
         Dim b As New Navegador(Sitio)
         b.Abrir("Login1.aspx")
         b.Enviar("btn_registroID", ("txt_cedulaID", "20111222"), ("txt_nvaClaveID", "nueva1"), ("txt_rpt_nvaClaveID", "nueva1"))
@@ -45,7 +45,7 @@ Public Class Ingreso
     End Sub
 
     <Fact>
-    Public Sub Job04_LoginAspxSegunSesion()
+    Public Sub LoginAspxSegunSesion()
         Dim b As New Navegador(Sitio)
         b.Abrir("login.aspx")
         Assert.EndsWith("/login.aspx", b.Url.AbsolutePath)
@@ -56,7 +56,7 @@ Public Class Ingreso
     End Sub
 
     <Fact>
-    Public Sub Job05_SolicitudSinSesionVaAlIngreso()
+    Public Sub SolicitudSinSesionVaAlIngreso()
         Dim b As New Navegador(Sitio)
         b.Abrir("Solicitud.aspx")
         Assert.EndsWith("/Login1.aspx", b.Url.AbsolutePath)
@@ -64,7 +64,7 @@ Public Class Ingreso
     End Sub
 
     <Fact>
-    Public Sub Job07_UsuarioSinFichaVeAvisoDeAcceso()
+    Public Sub UsuarioSinFichaVeAvisoDeAcceso()
         Sitio.Sql("INSERT INTO Maestro_Usuarios VALUES (30111222, 'sinficha', '2026-02-01', 1, 1)")
         Dim b As New Navegador(Sitio)
         b.Entrar("30111222", "sinficha")
@@ -84,7 +84,7 @@ Public Class Otros
     End Sub
 
     <Fact>
-    Public Sub Job25_BuscarClientePorNombre()
+    Public Sub BuscarClientePorNombre()
         Dim b As New Navegador(Sitio)
         Dim lineas = b.Abrir("Search_Cliente.ashx?q=Mar").Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
         Assert.Equal({"Gonzalez Maria", "Lopez Mariana"}, lineas.OrderBy(Function(x) x))
@@ -92,7 +92,7 @@ Public Class Otros
     End Sub
 
     <Fact>
-    Public Sub Job26_TestRegisterSeMuestra()
+    Public Sub TestRegisterSeMuestra()
         Dim b As New Navegador(Sitio)
         Assert.Contains("<h2>Test_register</h2>", b.Abrir("Test_register.aspx"))
     End Sub

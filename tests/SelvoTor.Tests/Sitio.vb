@@ -130,7 +130,7 @@ Public Class Navegador
 
     ''' <summary>Posts the form back: target is the __EVENTTARGET; a value Nothing drops a field (an unticked box).</summary>
     Public Function Enviar(target As String, ParamArray cambios As (String, String)()) As String
-        Dim campos = Campos_()
+        Dim campos = CamposDelFormulario()
         For Each c In cambios
             campos.RemoveAll(Function(x) x.Key = c.Item1)
             If c.Item2 IsNot Nothing Then campos.Add(New KeyValuePair(Of String, String)(c.Item1, c.Item2))
@@ -141,7 +141,7 @@ Public Class Navegador
         Return Leer(Http.PostAsync(New Uri(Url, accion), New FormUrlEncodedContent(campos)).Result)
     End Function
 
-    Private Function Campos_() As List(Of KeyValuePair(Of String, String))
+    Private Function CamposDelFormulario() As List(Of KeyValuePair(Of String, String))
         Dim campos As New List(Of KeyValuePair(Of String, String))
         For Each m As Match In Regex.Matches(Html, "<input\b[^>]*>|<select\b([^>]*)>(.*?)</select>|<textarea\b([^>]*)>(.*?)</textarea>", RegexOptions.Singleline)
             Dim a = Atributos(If(m.Groups(1).Success, m.Groups(1).Value, If(m.Groups(3).Success, m.Groups(3).Value, m.Value)))
