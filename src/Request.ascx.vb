@@ -35,7 +35,7 @@ Public Class Request
                                        Desayunos As Char) As Boolean
 
         Dim intResult As Integer = 0
-        'Creamos nuestro objeto Com mand
+        'Creamos nuestro objeto Command
         Dim sqlCmd As New SqlCommand("SP_SolicitudHoteles_Insertar")
 
         'Un try-catch para manejar los errores que se puedan producir
@@ -117,7 +117,7 @@ Public Class Request
                                        TipoViaje As Char) As Boolean
 
         Dim intResult As Integer = 0
-        'Creamos nuestro objeto Com mand
+        'Creamos nuestro objeto Command
         Dim sqlCmd As New SqlCommand("SP_SolicitudHoteles_InsertarHuespedes")
 
         'Un try-catch para manejar los errores que se puedan producir
@@ -176,7 +176,7 @@ Public Class Request
                             app_Hoteles As Boolean) As Integer
 
         Dim intResult As Integer = 0
-        'Creamos nuestro objeto Com mand
+        'Creamos nuestro objeto Command
         Dim sqlCmd As New SqlCommand("SP_InsertarUsuario_MS")
 
         'Un try-catch para manejar los errores que se puedan producir
@@ -224,7 +224,7 @@ Public Class Request
                                    strDireccion As String) As Boolean
 
         Dim intResult As Integer = 0
-        'Creamos nuestro objeto Com mand
+        'Creamos nuestro objeto Command
         Dim sqlCmd As New SqlCommand("SP_SolicitudHoteles_InsertarNuevoHuesped")
 
         'Un try-catch para manejar los errores que se puedan producir
